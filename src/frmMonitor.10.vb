@@ -14,18 +14,18 @@ Partial Public Class frmMonitor
     ''' Clicks during a load are not run now. The grid id is saved here and run by PendingTabLoad
     ''' once the Finally block below clears the busy flag.
     ''' </summary>
-    Private Sub SuperTabItemEventServer_Click(sender As Object, e As EventArgs)
+    Private Sub SuperTabItemEventServer_Click(sender As Object, e As EventArgs) Handles SuperTabItemEventServer.Click
         If _bGridLoadBusy Then
             _iPendingTabLoad = mintJNGridEventServer
             Exit Sub
         End If
         _bGridLoadBusy = True
-        FormManipulation.ControlEnableDisable(SuperTabControlEventServerResult, True)
-        FormManipulation.ControlEnableDisable(SuperTabItemEventServer_EventServer, True)
+        FormManipulation.ControlEnableDisable(SuperTabControlPanel6, True)
+        FormManipulation.ControlEnableDisable(SuperTabItemEventServer, True)
         Try
-            CommonAppTools.jnGridViewSetAllProperty(grdviewEventServerResult, mintJNGridEventServer)
-            FormManipulation.ControlEnableDisable(SuperTabItemEventServer_EventServer_ProgressBar, True)
-            CommonAppTools.SetControlPropertyThreadSafe(Label_What, "Text", ResMan.GetString("Loading"))
+            CommonAppTools.jnGridViewSetAllProperty(DataGridViewX2EventServer, mintJNGridEventServer)
+            FormManipulation.ControlEnableDisable(ProgressBarEventServer, True)
+            CommonAppTools.SetControlPropertyThreadSafe(LabelStatusEventServer, "Text", ResMan.GetString("Loading"))
             ' Reset so that the block below reloads and re-tags all three files on every click,
             ' not only the first.
             bArrayListGoodBadEventServerLoaded = False
@@ -34,31 +34,31 @@ Partial Public Class frmMonitor
                 strEventServerLoadError = ""
                 ' All three files are appended into the same list. A failed load adds a message
                 ' only when the file is missing. Other load failures leave no message.
-                If Not LoadArrayListFromFile(AddSlash(strBatchLogFileDirectory) & EVENTSERVER_MainErrorFile, "|", aArrayListGoodBadEventServer, True, AddSlash(strBatchLogFileDirectory) & EVENTSERVER_MainErrorFile) Then
-                    If Not FileIO.FileSystem.FileExists(AddSlash(strBatchLogFileDirectory) & EVENTSERVER_MainErrorFile) = True Then
+                If Not jnLoadArrayPassedFromTextFile(jnAddTrailingSlashToDirectoryIfDoesntExist(strBatchLogFileDirectory) & EVENTSERVER_MainErrorFile, aArrayListGoodBadEventServer) Then
+                    If Not FileIO.FileSystem.FileExists(jnAddTrailingSlashToDirectoryIfDoesntExist(strBatchLogFileDirectory) & EVENTSERVER_MainErrorFile) = True Then
                         strEventServerLoadError &= vbCrLf & strBatchLogFileDirectory & "\" & EVENTSERVER_MainErrorFile & " " & ResMan.GetString("FileDoesNotExist")
                     End If
                 End If
-                If Not LoadArrayListFromFile(AddSlash(strBatchLogFileDirectory) & EVENTSERVER_AppSDMMainErrorFile, "|", aArrayListGoodBadEventServer, True, AddSlash(strBatchLogFileDirectory) & EVENTSERVER_AppSDMMainErrorFile) Then
-                    If Not FileIO.FileSystem.FileExists(AddSlash(strBatchLogFileDirectory) & EVENTSERVER_AppSDMMainErrorFile) = True Then
+                If Not jnLoadArrayPassedFromTextFile(jnAddTrailingSlashToDirectoryIfDoesntExist(strBatchLogFileDirectory) & EVENTSERVER_AppSDMMainErrorFile, aArrayListGoodBadEventServer) Then
+                    If Not FileIO.FileSystem.FileExists(jnAddTrailingSlashToDirectoryIfDoesntExist(strBatchLogFileDirectory) & EVENTSERVER_AppSDMMainErrorFile) = True Then
                         strEventServerLoadError &= vbCrLf & strBatchLogFileDirectory & "\" & EVENTSERVER_AppSDMMainErrorFile & " " & ResMan.GetString("FileDoesNotExist")
                     End If
                 End If
-                If Not LoadArrayListFromFile(AddSlash(strBatchLogFileDirectory) & EVENTSERVER_SDMMainErrorFile, "|", aArrayListGoodBadEventServer, True, AddSlash(strBatchLogFileDirectory) & EVENTSERVER_SDMMainErrorFile) Then
-                    If Not FileIO.FileSystem.FileExists(AddSlash(strBatchLogFileDirectory) & EVENTSERVER_SDMMainErrorFile) = True Then
+                If Not jnLoadArrayPassedFromTextFile(jnAddTrailingSlashToDirectoryIfDoesntExist(strBatchLogFileDirectory) & EVENTSERVER_SDMMainErrorFile, aArrayListGoodBadEventServer) Then
+                    If Not FileIO.FileSystem.FileExists(jnAddTrailingSlashToDirectoryIfDoesntExist(strBatchLogFileDirectory) & EVENTSERVER_SDMMainErrorFile) = True Then
                         strEventServerLoadError &= vbCrLf & strBatchLogFileDirectory & "\" & EVENTSERVER_SDMMainErrorFile & " " & ResMan.GetString("FileDoesNotExist")
                     End If
                 End If
                 strEventServerLoadError = CommonAppTools.TrimCRLF(strEventServerLoadError)
-                CommonAppTools.SetControlPropertyThreadSafe(SuperTabItemEventServer_EventServer_ProgressBar, "Minimum", 1)
-                CommonAppTools.SetControlPropertyThreadSafe(SuperTabItemEventServer_EventServer_ProgressBar, "Value", 0)
-                CommonAppTools.SetControlPropertyThreadSafe(SuperTabItemEventServer_EventServer_ProgressBar, "Maximum", aArrayListGoodBadEventServer.Count)
+                CommonAppTools.SetControlPropertyThreadSafe(ProgressBarEventServer, "Minimum", 1)
+                CommonAppTools.SetControlPropertyThreadSafe(ProgressBarEventServer, "Value", 0)
+                CommonAppTools.SetControlPropertyThreadSafe(ProgressBarEventServer, "Maximum", aArrayListGoodBadEventServer.Count)
                 For i = 0 To aArrayListGoodBadEventServer.Count - 1
                     ' Progress is updated every 100 entries and on the last one. For example, 250
                     ' entries update at 1, 101, 201 and 250.
                     If i Mod 100 = 0 Or i = aArrayListGoodBadEventServer.Count - 1 Then
-                        CommonAppTools.SetControlPropertyThreadSafe(SuperTabItemEventServer_EventServer_ProgressBar, "Value", i + 1)
-                        CommonAppTools.SetControlPropertyThreadSafe(Label_What, "Text", ResMan.GetString("Loading") & " " & i + 1 & "/" & aArrayListGoodBadEventServer.Count)
+                        CommonAppTools.SetControlPropertyThreadSafe(ProgressBarEventServer, "Value", i + 1)
+                        CommonAppTools.SetControlPropertyThreadSafe(LabelStatusEventServer, "Text", ResMan.GetString("Loading") & " " & i + 1 & "/" & aArrayListGoodBadEventServer.Count)
                     End If
                     ' Lets the form repaint and see a close or shutdown. Exit Sub still runs the
                     ' Finally block, so the busy flag is always cleared.
@@ -93,36 +93,36 @@ Partial Public Class frmMonitor
                 Next i
                 bArrayListGoodBadEventServerLoaded = True
             End If
-            CommonAppTools.jnGridViewDataBindingThreadSafe(grdviewEventServerResult, aArrayListGoodBadEventServer)
+            CommonAppTools.jnGridViewDataBindingThreadSafe(DataGridViewX2EventServer, aArrayListGoodBadEventServer)
             LoadTheEventServerGrid()
-            FormManipulation.ControlEnableDisable(SuperTabItemEventServer_EventServer_ProgressBar, False)
+            FormManipulation.ControlEnableDisable(ProgressBarEventServer, False)
         Finally
             _bGridLoadBusy = False
-            FormManipulation.ControlEnableDisable(SuperTabControlEventServerResult, False)
-            FormManipulation.ControlEnableDisable(SuperTabItemEventServer_EventServer, False)
-            PendingTabLoad()
+            FormManipulation.ControlEnableDisable(SuperTabControlPanel6, False)
+            FormManipulation.ControlEnableDisable(SuperTabItemEventServer, False)
+            RunPendingTabLoad()
         End Try
     End Sub
 
     Private Sub LoadTheEventServerGrid()
-        SetControlPropertyThreadSafe(SuperTabItemEventServer_EventServer_ProgressBar, "Value", 0)
-        FormManipulation.ControlEnableDisable(jnGridEventServerResult, True)
-        CommonAppTools.IDataGridView_SuspendLayoutSafe(jnGridEventServerResult)
+        SetControlPropertyThreadSafe(ProgressBarEventServer, "Value", 0)
+        FormManipulation.ControlEnableDisable(DataGridViewX2EventServer, True)
+        CommonAppTools.IDataGridView_SuspendLayoutSafe(DataGridViewX2EventServer)
         Try
-            CommonAppTools.IDataGridView_ClearSafe(jnGridEventServerResult)
+            CommonAppTools.IDataGridView_ClearSafe(DataGridViewX2EventServer)
             Dim strEventLogTime As String = ""
             Dim strMessage As String = ""
             Dim strCategory As String = ""
             Dim bShowFileRow As Boolean = True
-            CommonAppTools.SetControlPropertyThreadSafe(SuperTabItemEventServer_EventServer_ProgressBar, "Minimum", 1)
-            CommonAppTools.SetControlPropertyThreadSafe(SuperTabItemEventServer_EventServer_ProgressBar, "Value", 0)
-            CommonAppTools.SetControlPropertyThreadSafe(SuperTabItemEventServer_EventServer_ProgressBar, "Maximum", aArrayListGoodBadEventServer.Count)
+            CommonAppTools.SetControlPropertyThreadSafe(ProgressBarEventServer, "Minimum", 1)
+            CommonAppTools.SetControlPropertyThreadSafe(ProgressBarEventServer, "Value", 0)
+            CommonAppTools.SetControlPropertyThreadSafe(ProgressBarEventServer, "Maximum", aArrayListGoodBadEventServer.Count)
             For i = 0 To aArrayListGoodBadEventServer.Count - 1
                 ' Updates every 20 rows here, because adding rows costs more per entry than
                 ' tagging.
                 If i Mod 20 = 0 Or i = aArrayListGoodBadEventServer.Count - 1 Then
-                    CommonAppTools.SetControlPropertyThreadSafe(SuperTabItemEventServer_EventServer_ProgressBar, "Value", i + 1)
-                    CommonAppTools.SetControlPropertyThreadSafe(Label_What, "Text", ResMan.GetString("Loading") & " " & i + 1 & "/" & aArrayListGoodBadEventServer.Count)
+                    CommonAppTools.SetControlPropertyThreadSafe(ProgressBarEventServer, "Value", i + 1)
+                    CommonAppTools.SetControlPropertyThreadSafe(LabelStatusEventServer, "Text", ResMan.GetString("Loading") & " " & i + 1 & "/" & aArrayListGoodBadEventServer.Count)
                 End If
                 CommonAppTools.DoEventsSafe1()
                 If ShutDownVariable OrElse bFormMonitorClosing Then
@@ -139,7 +139,7 @@ Partial Public Class frmMonitor
                 ' The filter looks for the localized "Error" or "Warning" words in the message
                 ' text, not in the category. A nonzero String_Find result means the word was
                 ' found.
-                If bCheckBoxShowErrorsAndWarnings = True Then
+                If CheckBoxEventServerNonZeroOnly.Checked = True Then
                     If Not String_Find(strMessage, ResMan.GetString("Error"), 1) = 0 Or Not String_Find(strMessage, ResMan.GetString("Warning"), 1) = 0 Then
                         bShowFileRow = True
                     Else
@@ -152,22 +152,22 @@ Partial Public Class frmMonitor
                 ' the sort below uses it.
                 Dim strRow As String() = New String() {strEventLogTime, strMessage, strCategory}
                 If bShowFileRow Then
-                    jnGridEventServerResult.Rows.Add(strRow)
+                    DataGridViewX2EventServer.Rows.Add(strRow)
                 End If
                 strRow = Nothing
             Next i
             ' A descending sort on the time column puts the newest entries first.
-            CommonAppTools.jnGridViewSortFieldFormatThreadSafe(jnGridEventServerResult, jnGridEventServerResult.Columns(0), System.ComponentModel.ListSortDirection.Descending)
+            CommonAppTools.jnGridViewSortFieldFormatThreadSafe(DataGridViewX2EventServer, DataGridViewX2EventServer.Columns(0), System.ComponentModel.ListSortDirection.Descending)
         Finally
-            CommonAppTools.IDataGridView_ResumeLayoutSafe(jnGridEventServerResult, True)
-            FormManipulation.ControlEnableDisable(jnGridEventServerResult, False)
+            CommonAppTools.IDataGridView_ResumeLayoutSafe(DataGridViewX2EventServer, True)
+            FormManipulation.ControlEnableDisable(DataGridViewX2EventServer, False)
         End Try
         ' Missing-file messages take the place of "Done", so they stay visible after the grid
         ' loads.
         If Not strEventServerLoadError = "" Then
-            SetControlPropertyThreadSafe(Label_What, "Text", strEventServerLoadError)
+            SetControlPropertyThreadSafe(LabelStatusEventServer, "Text", strEventServerLoadError)
         Else
-            SetControlPropertyThreadSafe(Label_What, "Text", ResMan.GetString("Done"))
+            SetControlPropertyThreadSafe(LabelStatusEventServer, "Text", ResMan.GetString("Done"))
         End If
     End Sub
 

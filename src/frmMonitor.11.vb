@@ -6,7 +6,7 @@ Imports System.Management
 Partial Public Class frmMonitor
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub DataGridViewX2EventServer_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub DataGridViewX2EventServer_DoubleClick(sender As Object, e As EventArgs) Handles DataGridViewX2EventServer.DoubleClick
         Dim aDataGridViewRow As DataGridViewRow = GetDataGridViewRowFromDataGridView(DataGridViewX2EventServer)
         If aDataGridViewRow Is Nothing Then
             Exit Sub
@@ -16,14 +16,14 @@ Partial Public Class frmMonitor
 
     End Sub
 
-    Private Sub JnButtonRefreshEventServer_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonRefreshEventServer_Click(sender As Object, e As EventArgs) Handles JnButtonRefreshEventServer.Click
 
         bArrayListGoodBadEventServerLoaded = False
-        PopulateTabEventServer(Me, Me)
+        SuperTabItemEventServer_Click(Me, EventArgs.Empty)
 
     End Sub
 
-    Private Sub CheckBoxEventServerNonZeroOnly_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBoxEventServerNonZeroOnly_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxEventServerNonZeroOnly.CheckedChanged
         If _bGridLoadBusy Then
             _iPendingTabLoad = 1
             Return
@@ -33,9 +33,9 @@ Partial Public Class frmMonitor
         EnableButtonsAndTabs(Me, False)
         Try
 
-            CheckBoxX2EventServerNonZeroOnly.Enabled = False
-            PopulateTabEventServer(Me, Me)
-            CheckBoxX2EventServerNonZeroOnly.Enabled = True
+            CheckBoxEventServerNonZeroOnly.Enabled = False
+            SuperTabItemEventServer_Click(Me, EventArgs.Empty)
+            CheckBoxEventServerNonZeroOnly.Enabled = True
         Finally
             ' The flag is cleared before RunPendingTabLoad, so the queued handler runs instead of
             ' being queued again.
@@ -46,7 +46,7 @@ Partial Public Class frmMonitor
         End Try
     End Sub
 
-    Private Sub SuperTabItemViewer_Click(sender As Object, e As EventArgs)
+    Private Sub SuperTabItemViewer_Click(sender As Object, e As EventArgs) Handles SuperTabItemViewer.Click
         If _bGridLoadBusy Then
             _iPendingTabLoad = 2
             Return
@@ -58,7 +58,7 @@ Partial Public Class frmMonitor
 
             ' Progress is counted in eighths of 100. 3/8 * 100 = 37.5 is rounded when stored in
             ' the Integer Value, giving 38.
-            ToolStripProgressBar1.Value = (2 / 8) * 100
+            ProgressBarViewer.Value = (2 / 8) * 100
 
             DataGridViewXViewer.DataSource = Nothing
             bArrayListGoodBadViewerLoaded = False
@@ -75,7 +75,7 @@ Partial Public Class frmMonitor
                 PictureBoxImage_Viewer.Visible = False
                 LabelXDateRunReportTimeDelta.Visible = False
 
-                ToolStripProgressBar1.Value = (3 / 8) * 100
+                ProgressBarViewer.Value = (3 / 8) * 100
 
                 PopulateTabViewer(Me, Me)
                 For i As Integer = 0 To aArrayListGoodBadViewer.Count - 1 Step 1
@@ -83,7 +83,7 @@ Partial Public Class frmMonitor
                     ' Refreshes progress every 40 rows and on the last row. With 80 entries it
                     ' goes from 50 at row 0 to (4 + 79/80) / 8 * 100 ≈ 62 at the last row.
                     If i Mod 40 = 0 Or i = aArrayListGoodBadViewer.Count - 1 Then
-                        ToolStripProgressBar1.Value = ((4 + i / aArrayListGoodBadViewer.Count) / 8) * 100
+                        ProgressBarViewer.Value = ((4 + i / aArrayListGoodBadViewer.Count) / 8) * 100
 
                         Me.LabelXViewerCount.Text = String.Format("{0}/{1}", 1 + i, aArrayListGoodBadViewer.Count)
                     End If
@@ -129,7 +129,7 @@ Partial Public Class frmMonitor
 
             End If
 
-            ToolStripProgressBar1.Value = (7 / 8) * 100
+            ProgressBarViewer.Value = (7 / 8) * 100
 
             DataGridViewXViewer.DataSource = aArrayListGoodBadViewer
 
@@ -141,7 +141,7 @@ Partial Public Class frmMonitor
 
             SetDecirsionNotification(TableLayoutPanelViewer, LabelXDateRunReportTimeDelta, DataGridViewXViewer, "First*File*", DataGridViewTextBoxColumn12, LabelXLastCheck_Viewer, LabelXLastCheckCount_Viewer, "Tries:", ToolTipSinceLastChecked)
 
-            ToolStripProgressBar1.Value = (8 / 8) * 100
+            ProgressBarViewer.Value = (8 / 8) * 100
 
         Finally
             _bGridLoadBusy = False
@@ -157,7 +157,7 @@ Partial Public Class frmMonitor
     ''' posts it to the message loop, so it starts after the current handler has unwound rather than
     ''' nesting inside it.
     ''' </summary>
-    Private Sub RunPendingTabLoad()
+    Friend Sub RunPendingTabLoad()
         Dim iTab = _iPendingTabLoad
         _iPendingTabLoad = 0
         If iTab <> 0 Then

@@ -8,7 +8,7 @@ Partial Public Class frmMonitor
 
     Private Sub LoadTheViewerGrid()
 
-        CheckBoxViewerNonZeroOnly.Enabled = False
+        CheckBoxViewerShowNonZero.Enabled = False
 
         Try
             DataGridViewX3Viewer.Rows.Clear()
@@ -22,7 +22,7 @@ Partial Public Class frmMonitor
             Dim bAddTheLine As Boolean = True
 
             'Populate Viewer Tab
-            labelItemStatusMessage.Text = "Populate Viewer Tab..."
+            LabelStatusViewer.Text = "Populate Viewer Tab..."
 
             For jj As Integer = (aArrayListGoodBadViewer.Count - 1) To 0 Step -1
 
@@ -31,7 +31,7 @@ Partial Public Class frmMonitor
                 ' Updates progress every 100 items and on the first item. For example, with Count
                 ' 250 and jj 199, it shows 50/250.
                 If jj Mod 100 = 0 Or jj = aArrayListGoodBadViewer.Count - 1 Then
-                    labelItemStatusMessage.Text = "Populate Viewer Tab - " & (jj + 1).ToString
+                    LabelStatusViewer.Text = "Populate Viewer Tab - " & (jj + 1).ToString
 
                     Label2.Text = "load count = " &
                                   Tools.FileMethods.CommaInsert((aArrayListGoodBadViewer.Count - (jj + 1)).ToString) &
@@ -66,7 +66,7 @@ Partial Public Class frmMonitor
                 strMostRecentFileDate =
                    Strings.Right(Strings.Left(DirectCast(aArrayListGoodBadViewer.Item(jj), System.Tuple(Of Integer, String, String)).Item3, 48), 18)
 
-                If CheckBoxViewerNonZeroOnly.Checked Then
+                If CheckBoxViewerShowNonZero.Checked Then
 
                     ' The filter sees only the first 19 characters of Item3.
                     If strMostRecentFileInfoString.IndexOf("Records=0") <> -1 Or strMostRecentFileInfoString.IndexOf("EDI Records=]") <> -1 Or strMostRecentFileInfoString.IndexOf("EDI Records=0") <> -1 Then
@@ -94,18 +94,18 @@ Partial Public Class frmMonitor
             DataGridViewX3Viewer.Sort(DataGridViewX3Viewer.Columns(0), ListSortDirection.Descending)
         Finally
             ' Re-enables the filter even if loading throws. The status line below is then skipped.
-            CheckBoxViewerNonZeroOnly.Enabled = True
+            CheckBoxViewerShowNonZero.Enabled = True
         End Try
 
         If strViewerLoadError <> "" Then
-            labelItemStatusMessage.Text = strViewerLoadError
+            LabelStatusViewer.Text = strViewerLoadError
         Else
-            labelItemStatusMessage.Text = "Ready"
+            LabelStatusViewer.Text = "Ready"
         End If
 
     End Sub
 
-    Private Sub DataGridViewX3Viewer_DoubleClick(sender As System.Object, e As System.EventArgs)
+    Private Sub DataGridViewX3Viewer_DoubleClick(sender As System.Object, e As System.EventArgs) Handles DataGridViewX3Viewer.DoubleClick
         Dim drThisDataGridRow As DataGridViewRow
 
         drThisDataGridRow = DataGridViewX3Viewer.CurrentRow
@@ -113,17 +113,17 @@ Partial Public Class frmMonitor
         If drThisDataGridRow IsNot Nothing Then
             ' Cell 1 holds the 19-character info text, used as a file name under the log directory
             ' and opened with its default program.
-            Process.Start(Path.Combine(strViewerLogFileDirectory, Trim(CStr(DataGridViewX3Viewer.Rows(drThisDataGridRow.Index).Cells(1).Value))))
+            CommonCoreLibrary.ShellExecute(Path.Combine(strViewerLogFileDirectory, Trim(CStr(DataGridViewX3Viewer.Rows(drThisDataGridRow.Index).Cells(1).Value))))
         End If
     End Sub
 
-    Private Sub JnButtonRefreshViewer_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub JnButtonRefreshViewer_Click(sender As System.Object, e As System.EventArgs) Handles JnButtonRefreshViewer.Click
 
         bArrayListGoodBadViewerLoaded = False
         Call CheckBoxViewerNonZeroOnly_CheckedChanged(Me, Nothing)
     End Sub
 
-    Private Sub CheckBoxViewerNonZeroOnly_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBoxViewerNonZeroOnly_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxViewerShowNonZero.CheckedChanged
         ' DoEvents in the load loop can fire this handler again mid-load. A re-entrant call only
         ' records a pending viewer load and returns.
         If _bGridLoadBusy Then
@@ -133,7 +133,7 @@ Partial Public Class frmMonitor
 
         _bGridLoadBusy = True
         JnButtonRefreshViewer.Enabled = False
-        CheckBoxViewerNonZeroOnly.Enabled = False
+        CheckBoxViewerShowNonZero.Enabled = False
 
         Try
             DataGridViewX3Viewer.SuspendLayout()
@@ -143,7 +143,7 @@ Partial Public Class frmMonitor
             _bGridLoadBusy = False
 
             JnButtonRefreshViewer.Enabled = True
-            CheckBoxViewerNonZeroOnly.Enabled = True
+            CheckBoxViewerShowNonZero.Enabled = True
 
             HelperModule53.FormSliderCodeEnd(Me)
 
@@ -151,24 +151,24 @@ Partial Public Class frmMonitor
 
     End Sub
 
-    Private Sub Slider1TimerValue_ValueChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub Slider1TimerValue_ValueChanged(sender As System.Object, e As System.EventArgs) Handles Slider1TimerValue.ValueChanged
 
         Try
             ' The slider counts 20-second steps: a value of 2 gives 40000 ms. A value of 0 is
             ' rejected by Timer.Interval, so the catch resets to 2 (40 seconds).
-            FillEventLogTabTimer.Interval = Slider1TimerValue.Value * 20000
+            TimerUpdate.Interval = Slider1TimerValue.Value * 20000
 
         Catch ex As Exception
-            FillEventLogTabTimer.Interval = 40000
+            TimerUpdate.Interval = 40000
             Slider1TimerValue.Value = 2
         End Try
 
     End Sub
 
-    Private Sub JnButtonControlUpdateTasks_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub JnButtonControlUpdateTasks_Click(sender As System.Object, e As System.EventArgs) Handles JnButtonControlUpdateTasks.Click
 
-        Dim dlgResult As DialogResult = frmUpdateTasks.ShowDialog(Me)
-        frmUpdateTasks = Nothing
+        Dim dlgResult As DialogResult = frmResaveCredentials.ShowDialog(Me)
+        frmResaveCredentials = Nothing
 
     End Sub
 

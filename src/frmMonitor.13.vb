@@ -152,11 +152,11 @@ Partial Public Class frmMonitor
         Friend Sub Finish()
             Try
                 If Not Owner.Monitor.IsDisposed Then
-                    If Owner.Monitor.txtProcessInfo.Text <> Report Then
-                        Owner.Monitor.txtProcessInfo.Text = Report
+                    If Owner.Monitor.TextBoxReportRunnerInfo.Text <> Report Then
+                        Owner.Monitor.TextBoxReportRunnerInfo.Text = Report
                     End If
                     ' Only the displayed text is upper-cased; the search string is used as given.
-                    If Owner.Monitor.txtProcessInfo.Text.ToUpper.Contains(Messages.pesString(20997)) Then
+                    If Owner.Monitor.TextBoxReportRunnerInfo.Text.ToUpper.Contains(Messages.pesString(20997)) Then
                         Owner.Monitor.lblProcessWarning.Visible = ConstantPool.pesInteger(11132) <> 0
                         Return
                     End If

@@ -11,7 +11,7 @@ Partial Public Class frmMonitor
         NativeMethods.GlobalMemoryStatusEx(_Native.memoryInfo)
         _TotalPhysicalMemory = _Native.memoryInfo.ullTotalPhys
         ' Bytes divided by 1024^3 give gigabytes: 17179869184 bytes shows as 16.
-        GroupBoxMemoryInformation.Text = "Physical Memory Installed Server Main Memory " & Math.Round(_TotalPhysicalMemory / 1024 ^ 3).ToString() & " Gig of memory available"
+        GroupBoxMeterUsedPhysicalMemory.Text = "Physical Memory Installed Server Main Memory " & Math.Round(_TotalPhysicalMemory / 1024 ^ 3).ToString() & " Gig of memory available"
         _AvailablePhysicalMemory = _Native.memoryInfo.ullAvailPhys
         _TotalPageFileSize = _Native.memoryInfo.ullTotalPageFile
         _AvailablePageFileSize = _Native.memoryInfo.ullAvailPageFile

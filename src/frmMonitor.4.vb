@@ -16,7 +16,7 @@ Partial Public Class frmMonitor
   ''' Each tick refreshes the memory meter and queue statistics, then may start the automatic
   ''' action. The meters timer is only enabled from the second tick onward.
   ''' </summary>
-  Private Sub TimerUpdate_Tick(sender As System.Object, e As System.EventArgs)
+  Private Sub TimerUpdate_Tick(sender As System.Object, e As System.EventArgs) Handles TimerUpdate.Tick
     Try
       JnButtonStartStop.Refresh()
 
@@ -26,11 +26,11 @@ Partial Public Class frmMonitor
         intPercentPhysicalMemoryUsed = jnPercentPhysicalMemoryUsedGet(8088)
 
         If intPercentPhysicalMemoryUsed >= 8092 Then
-          JnLabelMemoryStatus.Text = 10347 & intPercentPhysicalMemoryUsed & 10350
-          JnPanelMeterMemoryStatus.Height = CInt((8096 - intPercentPhysicalMemoryUsed) / 8100 * 8108)
+          LabelUsedPhysicalMemory.Text = 10347 & intPercentPhysicalMemoryUsed & 10350
+          PanelMeterUsedPhysicalMemory.Height = CInt((8096 - intPercentPhysicalMemoryUsed) / 8100 * 8108)
         Else
-          JnLabelMemoryStatus.Text = If(intPercentPhysicalMemoryUsed = 8116, "", "-")
-          JnPanelMeterMemoryStatus.Height = 8120
+          LabelUsedPhysicalMemory.Text = If(intPercentPhysicalMemoryUsed = 8116, "", "-")
+          PanelMeterUsedPhysicalMemory.Height = 8120
         End If
       End If
 
@@ -96,7 +96,7 @@ Partial Public Class frmMonitor
     Try
       Select Case cpu
         Case 8144
-          GetCPULoadPercentage = CInt(_perfCounterCPUIdle.NextValue)
+          GetCPULoadPercentage = CInt(PerformanceCounterCPUTotal.NextValue)
 
         Case Else
           GetCPULoadPercentage = 8148
@@ -165,10 +165,10 @@ Partial Public Class frmMonitor
   End Function
 
   Private Sub SetOtherInfo()
-    jnPercentPhysicalMemoryUsedUpdate()
+    GetMemoryInfo()
 
-    Me.JnPanelMeterPhysicalMemoryUsage.Height = CInt((8208 - _PercentPhysicalMemoryUsed) / 8212 * 8220)
-    Me.JnLabelPhysicalMemoryUsage.Text = 10347 & _PercentPhysicalMemoryUsed & 10350
+    Me.PanelMeterUsedPhysicalMemory.Height = CInt((8208 - _PercentPhysicalMemoryUsed) / 8212 * 8220)
+    Me.LabelUsedPhysicalMemory.Text = 10347 & _PercentPhysicalMemoryUsed & 10350
 
     jnSetFileSizeStatisticsAreaTransfer()
   End Sub
@@ -176,10 +176,10 @@ Partial Public Class frmMonitor
 
   Private Function GetCPUNumberOfCPUs() As Integer
     Try
-      GroupBoxCPUMultiBar.Text = 10516 & Environment.ProcessorCount.ToString() & 10531
+      GroupBoxCPUsLoad.Text = 10516 & Environment.ProcessorCount.ToString() & 10531
       GetCPUNumberOfCPUs = Environment.ProcessorCount
     Catch
-      GroupBoxCPUMultiBar.Text = 10536
+      GroupBoxCPUsLoad.Text = 10536
       GetCPUNumberOfCPUs = 8228
     End Try
   End Function
@@ -266,7 +266,7 @@ Partial Public Class frmMonitor
     End Try
   End Function
 
-  Private Sub JnButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub JnButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonOK.Click
     JnButtonStartStop.Refresh()
     UsersPasswordChangedFileEveryThing2Clean()
   End Sub

@@ -12,11 +12,11 @@ Partial Public Class frmMonitor
         Application.DoEvents()
 
         Dim strViewerAppName As String = ""
-        If IO.File.Exists(SetBackslashAtEndOfPath(ProgramFilesx86()) & ReportRunnerMonitorSubDir & SCHEDULER_VIEWER_APP_NAME) Then
-            strViewerAppName = SetBackslashAtEndOfPath(ProgramFilesx86()) & ReportRunnerMonitorSubDir & SCHEDULER_VIEWER_APP_NAME
+        If IO.File.Exists(jnAddTrailingSlashToDirectoryIfDoesntExist(ProgramFilesx86()) & ReportRunnerMonitorSubDir & SCHEDULER_VIEWER_APP_NAME) Then
+            strViewerAppName = jnAddTrailingSlashToDirectoryIfDoesntExist(ProgramFilesx86()) & ReportRunnerMonitorSubDir & SCHEDULER_VIEWER_APP_NAME
         Else
             ' The fallback path under "jn" is used as is, whether or not the file exists there.
-            strViewerAppName = SetBackslashAtEndOfPath(SetBackslashAtEndOfPath(SetBackslashAtEndOfPath(ProgramFilesx86()) & "jn") & ReportRunnerMonitorSubDirAlt) & SCHEDULER_VIEWER_APP_NAME
+            strViewerAppName = jnAddTrailingSlashToDirectoryIfDoesntExist(jnAddTrailingSlashToDirectoryIfDoesntExist(jnAddTrailingSlashToDirectoryIfDoesntExist(ProgramFilesx86()) & "jn") & ReportRunnerMonitorSubDirAlt) & SCHEDULER_VIEWER_APP_NAME
         End If
         SetToolStripText(CType(Me.ToolStripStatusLabelJobsMonitored, ToolStripStatusLabel), strViewerAppName)
         Dim strJobName As String = JOB_RUNNER_IDENTIFIER & strViewerAppName
@@ -29,8 +29,12 @@ Partial Public Class frmMonitor
 
         SetToolStripText(CType(Me.ToolStripStatusLabelLastContact2, ToolStripStatusLabel), String.Empty)
 
-        Me.txtBatchLogFileDirectory.Text = strBatchLogFileDirectory
-        Me.txtViewerLogFileDirectory.Text = strViewerLogFileDirectory
+        Me.LabelBatchLogFileDirectory.Text = strBatchLogFileDirectory
+        Me.LabelViewerLogFileDirectory.Text = strViewerLogFileDirectory
+        Me.JnButtonOpenBatchBackups.Tag = strBatchLogFileDirectory & "\Backups"
+        Me.JnButtonOpenViewerBackups.Tag = strViewerLogFileDirectory & "\Backups"
+        Me.LabelBatchLocation.Text = CStr(Me.JnButtonOpenBatchBackups.Tag)
+        Me.LabelViewerLocation.Text = CStr(Me.JnButtonOpenViewerBackups.Tag)
 
         SetToolStripText(CType(Me.lnkBatchLogFileFolder, ToolStripStatusLabel), strBatchLogFileDirectory)
         SetToolStripText(CType(Me.lnkViewerLogFileFolder, ToolStripStatusLabel), strViewerLogFileDirectory)
@@ -47,9 +51,9 @@ Partial Public Class frmMonitor
 
         ' These three arrays are parallel by index, so meter 00, label 00 and counter 00 must stay
         ' at the same position in each list.
-        Me._aPerformanceCounterJobs = New System.Diagnostics.PerformanceCounter() {Me.PerformanceCounterJob00, Me.PerformanceCounterJob01, Me.PerformanceCounterJob02, Me.PerformanceCounterJob03, Me.PerformanceCounterJob04, Me.PerformanceCounterJob05, Me.PerformanceCounterJob06, Me.PerformanceCounterJob07, Me.PerformanceCounterJob08, Me.PerformanceCounterJob09, Me.PerformanceCounterJob10, Me.PerformanceCounterJob11, Me.PerformanceCounterJob12, Me.PerformanceCounterJob13, Me.PerformanceCounterJob14, Me.PerformanceCounterJob15, Me.PerformanceCounterJob16, Me.PerformanceCounterJob17, Me.PerformanceCounterJob18, Me.PerformanceCounterJob19}
-        Me._aPanelMeterJobLoads = New Panel() {Me.PanelMeter00, Me.PanelMeter01, Me.PanelMeter02, Me.PanelMeter03, Me.PanelMeter04, Me.PanelMeter05, Me.PanelMeter06, Me.PanelMeter07, Me.PanelMeter08, Me.PanelMeter09, Me.PanelMeter10, Me.PanelMeter11, Me.PanelMeter12, Me.PanelMeter13, Me.PanelMeter14, Me.PanelMeter15, Me.PanelMeter16, Me.PanelMeter17, Me.PanelMeter18, Me.PanelMeter19}
-        Me._aLabelJobLoads = New Label() {Me.lblJobNum00, Me.lblJobNum01, Me.lblJobNum02, Me.lblJobNum03, Me.lblJobNum04, Me.lblJobNum05, Me.lblJobNum06, Me.lblJobNum07, Me.lblJobNum08, Me.lblJobNum09, Me.lblJobNum10, Me.lblJobNum11, Me.lblJobNum12, Me.lblJobNum13, Me.lblJobNum14, Me.lblJobNum15, Me.lblJobNum16, Me.lblJobNum17, Me.lblJobNum18, Me.lblJobNum19}
+        Me._aPerformanceCounterJobs = New System.Diagnostics.PerformanceCounter() {Me.PerformanceCounterJob1, Me.PerformanceCounterJob2, Me.PerformanceCounterJob3, Me.PerformanceCounterJob4, Me.PerformanceCounterJob5, Me.PerformanceCounterJob6, Me.PerformanceCounterJob7, Me.PerformanceCounterJob8, Me.PerformanceCounterJob9, Me.PerformanceCounterJob20, Me.PerformanceCounterJob20, Me.PerformanceCounterJob20, Me.PerformanceCounterJob20, Me.PerformanceCounterJob20, Me.PerformanceCounterJob20, Me.PerformanceCounterJob20, Me.PerformanceCounterJob20, Me.PerformanceCounterJob20, Me.PerformanceCounterJob20, Me.PerformanceCounterJob20}
+        Me._aPanelMeterJobLoads = New Panel() {Me.PanelMeterJob1Load, Me.PanelMeterJob2Load, Me.PanelMeterJob3Load, Me.PanelMeterJob4Load, Me.PanelMeterJob5Load, Me.PanelMeterJob6Load, Me.PanelMeterJob7Load, Me.PanelMeterJob8Load, Me.PanelMeterJob9Load, Me.PanelMeterJob10Load, Me.PanelMeterJob11Load, Me.PanelMeterJob12Load, Me.PanelMeterJob13Load, Me.PanelMeterJob14Load, Me.PanelMeterJob15Load, Me.PanelMeterJob16Load, Me.PanelMeterJob17Load, Me.PanelMeterJob18Load, Me.PanelMeterJob19Load, Me.PanelMeterJob20Load}
+        Me._aLabelJobLoads = New Label() {Me.LabelJob1Load, Me.LabelJob2Load, Me.LabelJob3Load, Me.LabelJob4Load, Me.LabelJob5Load, Me.LabelJob6Load, Me.LabelJob7Load, Me.LabelJob8Load, Me.LabelJob9Load, Me.LabelJob10Load, Me.LabelJob11Load, Me.LabelJob12Load, Me.LabelJob13Load, Me.LabelJob14Load, Me.LabelJob15Load, Me.LabelJob16Load, Me.LabelJob17Load, Me.LabelJob18Load, Me.LabelJob19Load, Me.LabelJob20Load}
         ' VB array bounds are upper indexes, so Length - 1 gives 20 slots, one per job counter at
         ' the same index.
         _aPerformanceCounterJobPIDs = _

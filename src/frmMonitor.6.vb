@@ -7,11 +7,12 @@ Partial Public Class frmMonitor
     Inherits DevComponents.DotNetBar.Office2007Form
 
 #Region "Form Events and Functions"
-    Private Sub frmMonitor_Shown(sender As Object, e As EventArgs)
+    Private Sub frmMonitor_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         PreformInitialApplicationSteps(Me, Nothing)
     End Sub
 
-    Private Sub frmMonitor_FormClosed(sender As Object, e As FormClosedEventArgs)
+    Private Sub frmMonitor_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        bFormMonitorClosing = True
         _oJobMeterToolTip.Dispose()
     End Sub
 
@@ -31,7 +32,7 @@ Partial Public Class frmMonitor
         End Try
     End Function
 
-    Private Sub JnButtonOpenServices_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonOpenServices_Click(sender As Object, e As EventArgs) Handles JnButtonServices.Click
         MsgBox("Services will now be opened." & vbCrLf &
                "Once opened you can select the service that you want or search for a service that you want and perform your task.")
         Try
@@ -48,7 +49,7 @@ Partial Public Class frmMonitor
         End Try
     End Sub
 
-    Private Sub JnButtonOpenEventViewer_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonOpenEventViewer_Click(sender As Object, e As EventArgs) Handles JnButtonEventViewer.Click
         MsgBox("Event Viewer will now be opened." & vbCrLf &
                "Once opened examine the events that might relate to the problem that you are researching." & vbCrLf &
                "Possible unhandled errors might be caught at the time of occurance.",
@@ -204,7 +205,7 @@ Partial Public Class frmMonitor
         End If
     End Sub
 
-    Partial Private Class GridState
+    Partial Friend Class GridState
         Public ProcessInfos As List(Of Tuple(Of Integer, String, String))
         Public Monitor As frmMonitor
     End Class

@@ -8,9 +8,9 @@ Partial Public Class frmMonitor
     ''' Fills the three scheduler panes from every task in the root folder. Each task has three
     ''' separate Try blocks, so an error in one pane's section does not skip the other two.
     ''' </summary>
-    Private Sub SuperTabItem2Scheduler_Click(sender As Object, e As EventArgs)
+    Private Sub SuperTabItem2Scheduler_Click(sender As Object, e As EventArgs) Handles SuperTabItem2Scheduler.Click, btnSchedulerRefresh.Click
         Me.btnSchedulerRefresh.Enabled = (PerformanceTestMode = False)
-        Me.btnSchedulerAddTask.Enabled = (PerformanceTestMode = False)
+        Me.JnButtonControlUpdateTasks.Enabled = (PerformanceTestMode = False)
         ' Lets the button state repaint before the scheduler reads block the UI thread. The form
         ' can close meanwhile, hence the disposal checks that follow.
         Application.DoEvents()
@@ -153,18 +153,18 @@ Partial Public Class frmMonitor
 
                     ' The panes are written only after the service has been released. All three
                     ' headers use the same "# Scheduled Tasks" label with their own counts.
-                    txtboxReadTaskSchedulerOutput.Text = "# Scheduled Tasks: " & countTasks.ToString & vbCrLf & vbCrLf & summary.ToString
-                    txtboxReadTaskSchedulerRunTasks.Text = "# Scheduled Tasks: " & countTasks_Running.ToString & vbCrLf & vbCrLf & summary_running.ToString
-                    txtboxReadTaskSchedulerFailedTasks.Text = "# Scheduled Tasks: " & countTasks_Enabled.ToString & vbCrLf & vbCrLf & summary_enabled.ToString
+                    TextBoxSchedulerAll.Text = "# Scheduled Tasks: " & countTasks.ToString & vbCrLf & vbCrLf & summary.ToString
+                    TextBoxUpcomingRuns.Text = "# Scheduled Tasks: " & countTasks_Running.ToString & vbCrLf & vbCrLf & summary_running.ToString
+                    TextBoxMissedRunsAndFailures.Text = "# Scheduled Tasks: " & countTasks_Enabled.ToString & vbCrLf & vbCrLf & summary_enabled.ToString
                 Catch ex As Exception
                     MsgBox("UNKNOWN ERROR - Task Scheduler Not Found: " & ex.Message, MsgBoxStyle.Exclamation)
-                    txtboxReadTaskSchedulerOutput.Text = "Error: " & ex.Message
-                    txtboxReadTaskSchedulerRunTasks.Text = "Error: " & ex.Message
-                    txtboxReadTaskSchedulerFailedTasks.Text = "Error: " & ex.Message
+                    TextBoxSchedulerAll.Text = "Error: " & ex.Message
+                    TextBoxUpcomingRuns.Text = "Error: " & ex.Message
+                    TextBoxMissedRunsAndFailures.Text = "Error: " & ex.Message
                 End Try
                 ' Re-enabled on both the success and error paths, whatever the performance test
                 ' mode.
-                Me.btnSchedulerAddTask.Enabled = True
+                Me.JnButtonControlUpdateTasks.Enabled = True
             End If
         End If
     End Sub

@@ -9,9 +9,9 @@ Imports System.Management
 Partial Public Class frmMonitor
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub SuperTabItem1Processes_Click(sender As Object, e As EventArgs)
+    Private Sub SuperTabItem1Processes_Click(sender As Object, e As EventArgs) Handles SuperTabItem1Processes.Click
         ' Once the counter panel is disposed, the tab is not reloaded.
-        If GroupPanelProcessesCounter.IsDisposed Then
+        If GroupBox1.IsDisposed Then
             Exit Sub
         Else
             Call LoadTabProcessesOnGo()
@@ -20,12 +20,12 @@ Partial Public Class frmMonitor
         End If
     End Sub
 
-    Private Sub JnButtonCopyProcessInfo_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonCopyProcessInfo_Click(sender As Object, e As EventArgs) Handles JnButtonCopyProcessInfo.Click
         Try
 
             ' Clipboard.SetText throws on an empty string or a busy clipboard, and the catch
             ' reports either case.
-            Clipboard.SetText(TextBoxProcessesInfo.Text)
+            Clipboard.SetText(TextBoxReportRunnerInfo.Text)
 
         Catch ex As Exception
             Dim MsgBoxResult As MsgBoxResult
@@ -34,10 +34,10 @@ Partial Public Class frmMonitor
         End Try
     End Sub
 
-    Private Sub JnButtonCopyTaskSchedulerAll_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonCopyTaskSchedulerAll_Click(sender As Object, e As EventArgs) Handles JnButtonCopyTaskSchedulerAll.Click
         Try
 
-            Clipboard.SetText(TextBoxTaskSchedulerReportRunnerTasksAll.Text)
+            Clipboard.SetText(TextBoxSchedulerAll.Text)
 
         Catch ex As Exception
             Dim MsgBoxResult As MsgBoxResult
@@ -46,10 +46,10 @@ Partial Public Class frmMonitor
         End Try
     End Sub
 
-    Private Sub JnButtonCopyUpcomingRuns_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonCopyUpcomingRuns_Click(sender As Object, e As EventArgs) Handles JnButtonCopyUpcomingRuns.Click
         Try
 
-            Clipboard.SetText(TextBoxUpcomingReportRuns.Text)
+            Clipboard.SetText(TextBoxUpcomingRuns.Text)
 
         Catch ex As Exception
             Dim MsgBoxResult As MsgBoxResult
@@ -58,10 +58,10 @@ Partial Public Class frmMonitor
         End Try
     End Sub
 
-    Private Sub TextBoxCopyMissedRunsAndFailures_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBoxCopyMissedRunsAndFailures_TextChanged(sender As Object, e As EventArgs) Handles JnButtonCopyMissesAndFailures.Click
         Try
 
-            Clipboard.SetText(TextBoxCopyMissedRunsAndFailures.Text)
+            Clipboard.SetText(TextBoxMissedRunsAndFailures.Text)
 
         Catch ex As Exception
             Dim MsgBoxResult As MsgBoxResult
@@ -70,16 +70,16 @@ Partial Public Class frmMonitor
         End Try
     End Sub
 
-    Private Sub JnButtonOpenBatchBackups_Click(sender As Object, e As EventArgs)
-        Process.Start(CStr(JnButtonOpenBatchBackups.Tag))
+    Private Sub JnButtonOpenBatchBackups_Click(sender As Object, e As EventArgs) Handles JnButtonOpenBatchBackups.Click
+        CommonCoreLibrary.ShellExecute(CStr(JnButtonOpenBatchBackups.Tag))
     End Sub
 
-    Private Sub JnButtonOpenViewerBackups_Click(sender As Object, e As EventArgs)
-        Process.Start(CStr(JnButtonOpenViewerBackups.Tag))
+    Private Sub JnButtonOpenViewerBackups_Click(sender As Object, e As EventArgs) Handles JnButtonOpenViewerBackups.Click
+        CommonCoreLibrary.ShellExecute(CStr(JnButtonOpenViewerBackups.Tag))
     End Sub
 
-    Private Sub JnButtonControl1_Click(sender As Object, e As EventArgs)
-        Process.Start("https://support.cyvenix.com/mod/page/view.php?id=4277")
+    Private Sub JnButtonControl1_Click(sender As Object, e As EventArgs) Handles JnButtonControl1.Click
+        CommonCoreLibrary.ShellExecute("https://support.cyvenix.com/mod/page/view.php?id=4277")
     End Sub
 
 
@@ -87,7 +87,7 @@ Partial Public Class frmMonitor
     ''' The loop below calls DoEvents, so a second click can arrive mid-load. That click only
     ''' records a pending request in _iPendingTabLoad and returns instead of starting a nested load.
     ''' </summary>
-    Private Sub SuperTabItem3Batch_Click(sender As Object, e As EventArgs)
+    Private Sub SuperTabItem3Batch_Click(sender As Object, e As EventArgs) Handles SuperTabItem3Batch.Click
         If _bGridLoadBusy Then
             _iPendingTabLoad = 1
             Return
@@ -95,12 +95,12 @@ Partial Public Class frmMonitor
         _bGridLoadBusy = True
         ' These controls stay disabled while DoEvents runs so input cannot change the grid or
         ' search mid-load.
-        DataGridViewReportRunnerBatchReports.Enabled = False
+        DataGridViewX1.Enabled = False
         JTextBoxSearch.Enabled = False
         JButtonSearchClear.Enabled = False
 
         Try
-            GridLoadGuard.GridLoadBegin(DataGridViewReportRunnerBatchReports, DataGridViewDataCommonFolders, JTextBoxSearch, JButtonSearchClear, False)
+            GridLoadGuard.GridLoadBegin(DataGridViewX1, DataGridViewDataCommonFolders, JTextBoxSearch, JButtonSearchClear, False)
 
             bArrayListGoodBadBatchLoaded = False
             Dim strStartDateTime = ""
@@ -137,7 +137,7 @@ Partial Public Class frmMonitor
                 End If
 
                 Dim strBackupFilePath As String = ""
-                DataGridViewReportRunnerBatchReports.Rows.Clear()
+                DataGridViewX1.Rows.Clear()
 
                 bArrayListGoodBadBatchLoaded = True
                 ' An empty list gives -1 here, so the loop does not run.
@@ -148,8 +148,8 @@ Partial Public Class frmMonitor
                     ' labels show 1, 1001, 2001 and 2500.
                     If iBatchInt Mod 1000 = 0 Or iBatchInt = aArrayListGoodBadBatch.Count - 1 Then
                         LabelSearchMultiFiles.Text = "Dataset " & iBatchInt + 1 & "/" & aArrayListGoodBadBatch.Count
-                        StartupLoadLabels.Text = "Packages Reports Dataset " & iBatchInt + 1 & "/" & aArrayListGoodBadBatch.Count
-                        Call DoEventsMinimum2(10, 2000, errDoEvents)
+                        LabelPleaseWaitBatch.Text = "Packages Reports Dataset " & iBatchInt + 1 & "/" & aArrayListGoodBadBatch.Count
+                        Call DoEventsMinimum(10, 2000, errDoEvents)
                         LabelSearchMultiFiles.Refresh()
                     End If
                     ' Pumping messages on each row can close the form, so disposal is checked
@@ -159,7 +159,7 @@ Partial Public Class frmMonitor
                     ' Field 3 holds the backup path, and its last CSV item is taken. Any entry
                     ' with fewer than four fields throws here.
                     strBackupFilePath = FixPath(strBatchLogFileDirectory & GetLastFromStringCSV(Split(aArrayListGoodBadBatch(iBatchInt), jnBatchMonitorStringSplitter)(3)))
-                    If FileExists(strBackupFilePath) Then
+                    If jnFileNameExists(strBackupFilePath) Then
                         Dim bChangesMade = CBool(0)
                         Dim strBatchResultBackupReadLine = ReplaceInString(ReadLine(strBackupFilePath, 1, bChangesMade), strCRLF2c, strCRt & strCRLF, 0, -1, CompareMethod.Text)
                         ' When ReadLine reports changes, commas are quoted and each strCR & strLF
@@ -186,10 +186,10 @@ Partial Public Class frmMonitor
         Finally
             ' Runs on errors too, so the busy flag and controls are always restored.
             _bGridLoadBusy = False
-            DataGridViewReportRunnerBatchReports.Enabled = True
+            DataGridViewX1.Enabled = True
             JTextBoxSearch.Enabled = True
             JButtonSearchClear.Enabled = True
-            GridLoadGuard.GridLoadEnd(DataGridViewReportRunnerBatchReports, JTextBoxSearch, JButtonSearchClear, False)
+            GridLoadGuard.GridLoadEnd(DataGridViewX1, JTextBoxSearch, JButtonSearchClear, False)
         End Try
     End Sub
 

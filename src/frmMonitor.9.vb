@@ -13,13 +13,13 @@ Partial Public Class frmMonitor
 
     Private Sub LoadTheBatchGrid()
 
-        Me.ProgressBarBatchLog.Value = 0
-        Me.DataGridViewBatchLogList.Enabled = False
-        Me.DataGridViewBatchLogList.SuspendLayout()
+        Me.ProgressBar1.Value = 0
+        Me.DataGridViewX1.Enabled = False
+        Me.DataGridViewX1.SuspendLayout()
 
         Try
 
-            Me.DataGridViewBatchLogList.Rows.Clear()
+            Me.DataGridViewX1.Rows.Clear()
 
             Dim strBatchID As String = ""
             Dim strRunStartDate As String = ""
@@ -34,8 +34,8 @@ Partial Public Class frmMonitor
                 ' Progress updates only every 25th entry and on the last one, to save repaints.
                 ' For example, 100 entries show 1, 26, 51, 76 and 100.
                 If ((i Mod 25 = 0) Or (i = Me.aArrayListGoodBadBatch.Count - 1)) Then
-                    Me.ProgressBarBatchLog.Value = i + 1
-                    Me.LabelBatchLogCount.Text = "Loading " + (i + 1).ToString + "/" + (Me.aArrayListGoodBadBatch.Count).ToString
+                    Me.ProgressBar1.Value = i + 1
+                    Me.Label12.Text = "Loading " + (i + 1).ToString + "/" + (Me.aArrayListGoodBadBatch.Count).ToString
                 End If
 
                 ' DoEvents lets the user click or close the form mid-load. Those re-entrant events
@@ -85,7 +85,7 @@ Partial Public Class frmMonitor
                     Dim drow As String() = drArr
 
                     If (bLoadItem = True) Then
-                        Dim iAddValue As Integer = Me.DataGridViewBatchLogList.Rows.Add(drow)
+                        Dim iAddValue As Integer = Me.DataGridViewX1.Rows.Add(drow)
                     End If
 
                     drow = Nothing
@@ -95,52 +95,52 @@ Partial Public Class frmMonitor
 
             ' Sorting runs once after all rows are added. The cells hold strings, so the order is
             ' by text.
-            Me.DataGridViewBatchLogList.Sort(Me.DataGridViewBatchLogList.Columns(ColumnHeader.runStart_index), ListSortDirection.Descending) ' sort descending
+            Me.DataGridViewX1.Sort(Me.DataGridViewX1.Columns(ColumnHeader.runStart_index), ListSortDirection.Descending) ' sort descending
 
         Finally
 
             ' The grid is resumed and re-enabled even if loading throws.
-            Me.DataGridViewBatchLogList.ResumeLayout()
+            Me.DataGridViewX1.ResumeLayout()
 
             ' Turn the grid back on
-            Me.DataGridViewBatchLogList.Enabled = True
+            Me.DataGridViewX1.Enabled = True
 
         End Try
 
         ' Check for an error list loading a list
         If (Me.strBatchLoadError <> "") Then
             ' Display the error
-            Me.LabelBatchLogCount.Text = Me.strBatchLoadError
+            Me.Label12.Text = Me.strBatchLoadError
             Exit Sub
         End If
 
         ' Clear the label
-        Me.LabelBatchLogCount.Text = ""
+        Me.Label12.Text = ""
 
     End Sub
 
-    Private Sub SuperTabItemBackups_Click(sender As Object, e As EventArgs)
+    Private Sub SuperTabItemBackups_Click(sender As Object, e As EventArgs) Handles SuperTabItemBackups.Click
 
         ' Refresh the grid
         Call LoadTheBatchGrid()
 
     End Sub
 
-    Private Sub JnButtonOpenViewerLogDirectory_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonOpenViewerLogDirectory_Click(sender As Object, e As EventArgs) Handles JnButtonOpenViewerLogDirectory.Click
 
         ' Open the explorer to the viewer log file directory
         Call CommonCoreLibrary.ShellExecute(Me.strViewerLogFileDirectory)
 
     End Sub
 
-    Private Sub JnButtonOpenBatchLogDirectory_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonOpenBatchLogDirectory_Click(sender As Object, e As EventArgs) Handles JnButtonOpenBatchLogDirectory.Click, JnButtonControl3.Click
 
         ' Open the explorer to the batch log file directory
         Call CommonCoreLibrary.ShellExecute(Me.strBatchLogFileDirectory)
 
     End Sub
 
-    Private Sub CheckBoxBatchNonZeroOnly_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBoxBatchNonZeroOnly_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxBatchNonZeroOnly.CheckedChanged
 
         ' A load is already running, so only record that the batch log tab needs reloading instead
         ' of starting a nested load.
@@ -150,23 +150,23 @@ Partial Public Class frmMonitor
 
             Me._bGridLoadBusy = True
             Me.CheckBoxBatchNonZeroOnly.Enabled = False
-            Me.ButtonItemRefreshBatch.Enabled = False
+            Me.JnButtonRefreshBatch.Enabled = False
             Me.CheckBoxPreviousMonth.Enabled = False
 
             Try
 
-                Me.TabControlBatchLogs.Enabled = False
+                Me.SuperTabControlPanel5.Enabled = False
 
                 Call LoadTheBatchGrid()
 
-                Me.TabControlBatchLogs.Enabled = True
+                Me.SuperTabControlPanel5.Enabled = True
 
             Finally
                 ' The finally block restores the controls, so a failed load cannot leave them
                 ' disabled.
                 Me._bGridLoadBusy = False
                 Me.CheckBoxBatchNonZeroOnly.Enabled = True
-                Me.ButtonItemRefreshBatch.Enabled = True
+                Me.JnButtonRefreshBatch.Enabled = True
                 Me.CheckBoxPreviousMonth.Enabled = True
                 Call frmMonitor_ReEnableControls(Me)
             End Try
@@ -174,7 +174,7 @@ Partial Public Class frmMonitor
 
     End Sub
 
-    Private Sub JnButtonRefreshBatch_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonRefreshBatch_Click(sender As Object, e As EventArgs) Handles JnButtonRefreshBatch.Click
 
         ' Clearing the flag marks the cached list as stale before the load runs again.
         Me.bArrayListGoodBadBatchLoaded = CBool(False)
@@ -182,15 +182,15 @@ Partial Public Class frmMonitor
 
     End Sub
 
-    Private Sub CheckBoxPreviousMonth_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBoxPreviousMonth_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxPreviousMonth.CheckedChanged
         Me.bArrayListGoodBadBatchLoaded = CBool(False)
         Call frmMonitor_Load(Me, Nothing)
     End Sub
 
-    Private Sub DataGridViewX1_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub DataGridViewX1_DoubleClick(sender As Object, e As EventArgs) Handles DataGridViewX1.DoubleClick
 
         ' Open the batch log file of the selected row
-        Dim oRow As DataGridViewRow = Me.DataGridViewBatchLogList.CurrentRow()
+        Dim oRow As DataGridViewRow = Me.DataGridViewX1.CurrentRow()
 
         If (oRow Is Nothing) Then
             Exit Sub
@@ -200,11 +200,11 @@ Partial Public Class frmMonitor
 
         ' View log rows reuse the batch ID column for hidden data, so only non-view rows name a
         ' log file.
-        bIsViewLogEntry = (Me.DataGridViewBatchLogList.Rows(oRow.Index).Cells(ColumnHeader.runBatchType_index).Value.ToString = conViewLogHeader)
+        bIsViewLogEntry = (Me.DataGridViewX1.Rows(oRow.Index).Cells(ColumnHeader.runBatchType_index).Value.ToString = conViewLogHeader)
 
         If (bIsViewLogEntry = False) Then
             ' The ID is trimmed before it is joined to the batch log directory.
-            Call CommonCoreLibrary.ShellExecute(Path.Combine(strBatchLogFileDirectory, Trim(Me.DataGridViewBatchLogList.Rows(oRow.Index).Cells(ColumnHeader.batchId_index).Value.ToString)))
+            Call CommonCoreLibrary.ShellExecute(Path.Combine(strBatchLogFileDirectory, Trim(Me.DataGridViewX1.Rows(oRow.Index).Cells(ColumnHeader.batchId_index).Value.ToString)))
 
         Else
 
@@ -214,19 +214,19 @@ Partial Public Class frmMonitor
 
     End Sub
 
-    Private Sub ButtonItemFileRuleLogs_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemFileRuleLogs_Click(sender As Object, e As EventArgs) Handles ButtonItemFileRuleLogs.Click
 
         Call CommonCoreLibrary.ShellExecute(Path.Combine(strBatchLogFileDirectory, FILE_External))
 
     End Sub
 
-    Private Sub ButtonItemMailRuleLogs_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemMailRuleLogs_Click(sender As Object, e As EventArgs) Handles ButtonItemMailRuleLogs.Click
 
         Call CommonCoreLibrary.ShellExecute(Path.Combine(strBatchLogFileDirectory, FOLDER_Monitor))
 
     End Sub
 
-    Private Sub ButtonItemSQLRuleLogs_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemSQLRuleLogs_Click(sender As Object, e As EventArgs) Handles ButtonItemSQLRuleLogs.Click
 
         Call CommonCoreLibrary.ShellExecute(Path.Combine(strBatchLogFileDirectory, FOLDER_Batch))
 

@@ -172,4 +172,124 @@ Partial Public Class frmMonitor
     ''' </summary>
     Private _aJobMeterToolTipTargets() As List(Of Control)
 
+    Friend bFormMonitorClosing As Boolean = False
+
+    ''' <summary>
+    ''' After the window is shown: starts the timer, loads the tab selected at start and tells
+    ''' whether the monitor runs as an administrator.
+    ''' </summary>
+    Private Sub PreformInitialApplicationSteps(ByVal oForm As frmMonitor, ByVal oArgs As Object)
+        oForm.TimerUpdate.Enabled = True
+        oForm.LabelRunAsAdministrator.Text = If(oForm.IsRunningAsAdministrator(), "Running as Administrator", "Not running as Administrator")
+        oForm.SuperTabControlEventServer.SelectedTab.PerformClick()
+    End Sub
+
+    Private Sub TimerMeters_Tick(sender As Object, e As EventArgs) Handles TimerMeters.Tick
+        jnUpdateProcessStats()
+        Try
+            SetOtherInfo()
+        Catch ex As Exception
+            ' The memory status call is Windows' own; elsewhere it fails and the meter stays.
+            HandleException("SetOtherInfo", ex)
+        End Try
+    End Sub
+
+    Private Sub HandleException(ByVal strSource As String, ByVal ex As Exception)
+        LogCounterErrorOnce(strSource, ex)
+    End Sub
+
+    Private Sub LogDebugDevelopmentError(ByVal oMessage As Object)
+        Trace.WriteLine(Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & FixNull(oMessage))
+    End Sub
+
+    Private Function jnCurrentControlCountGet() As Integer
+        Return Me.Controls.Count
+    End Function
+
+    'The physical memory used, or the default while it is not known
+    Private Function jnPercentPhysicalMemoryUsedGet(ByVal intDefault As Integer) As Integer
+        Return If(_TotalPhysicalMemory = 0, intDefault, _PercentPhysicalMemoryUsed)
+    End Function
+
+    Private Sub UpdateQueueStatistics()
+        ToolStripStatusLabelMonitorStatus.Text = _TotalReportRunnerProcessesRunning.ToString() & " Report Runner Monitor processes running"
+        ToolStripStatusLabelLastContact2.Text = "Last update: " & Now.ToLongTimeString()
+    End Sub
+
+    'A dialog of the monitor is open
+    Private Function UserMessageVisibleGet() As Boolean
+        Return Me.OwnedForms.Length > 0
+    End Function
+
+    'The status strip shows an error of the timer
+    Private Function ReportCRNFMaxIterationsExceededVisibleGet() As Boolean
+        Return ToolStripStatusLabelStatus.Text <> ""
+    End Function
+
+    Private Sub jnUpdateToolTips()
+        _oJobMeterToolTip.SetToolTip(GroupBox1, _TotalReportRunnerProcessesRunning.ToString() & " of " & _aPanelMeterJobLoads.Length.ToString() & " job meters in use")
+    End Sub
+
+    'The physical memory and page file sizes, on the memory meter's tooltip
+    Private Sub jnSetFileSizeStatisticsAreaTransfer()
+        Dim strSizes As String = "Physical memory: " & Math.Round(_AvailablePhysicalMemory / 1024 ^ 3, 1).ToString() & " of " & Math.Round(_TotalPhysicalMemory / 1024 ^ 3, 1).ToString() & " GB free" & vbCrLf &
+            "Page file: " & _PercentUsedPage.ToString() & "% of " & Math.Round(_TotalPageFileSize / 1024 ^ 3, 1).ToString() & " GB used"
+        _oJobMeterToolTip.SetToolTip(PanelMeterUsedPhysicalMemory, strSizes)
+        _oJobMeterToolTip.SetToolTip(LabelUsedPhysicalMemory, strSizes)
+    End Sub
+
+    Private Sub LoadTabProcessesOnGo()
+        ListProcessInformation()
+    End Sub
+
+    'The process name and id of a parent process, or the id alone when it is gone
+    Friend Function _ResolveParentPid(ByVal strParentPid As String) As String
+        Try
+            Using oParent As Process = Process.GetProcessById(CInt(strParentPid))
+                Return oParent.ProcessName & " (" & strParentPid & ")"
+            End Using
+        Catch ex As Exception
+            Return strParentPid
+        End Try
+    End Function
+
+    'The row's log file: the first field of the event server entry that the row shows
+    Private Function GetInstanceNameFromDataGridViewRow(ByVal oRow As DataGridViewRow) As String
+        For Each oEntry As Object In aArrayListGoodBadEventServer
+            If TrimCRLF(StringSplit(oEntry, "|", 3)) = FixNull(oRow.Cells(0).Value) AndAlso TrimCRLF(StringSplit(oEntry, "|", StringSplitCount(oEntry, "|") - 1)) = FixNull(oRow.Cells(1).Value) Then
+                Return TrimCRLF(StringSplit(oEntry, "|", 1))
+            End If
+        Next
+        Return ""
+    End Function
+
+    'Before the viewer's log files are checked: their count, or why there are none
+    Private Sub PopulateTabViewer(ByVal oForm As frmMonitor, ByVal oSender As Object)
+        LabelStatusViewer.Text = If(strViewerLoadError <> "", strViewerLoadError, "Checking " & aArrayListGoodBadViewer.Count.ToString() & " log files...")
+    End Sub
+
+    'The date and name of the oldest or newest file of a run's folder, "" when it has none
+    Private Function jnSortableDirectoryInfoHeavyLight(ByVal strFolder As String, ByVal bOldest As Boolean) As String
+        If Not jnDirectoryExists(strFolder) OrElse jnIsDirectoryEmpty(strFolder) Then Return ""
+        Dim strFile As String = CStr(jnLoadAndSortDirectoryFiles(strFolder, Not bOldest)(0))
+        Return IO.File.GetLastWriteTime(strFile).ToString("yyyy-MM-dd HH:mm:ss") & " " & GetShortInstanceName(strFile)
+    End Function
+
+    'Pending loads (RunPendingTabLoad): 1 loads the tab in view again
+    Private Sub RaiseViewerRefresh()
+        SuperTabControlEventServer.SelectedTab.PerformClick()
+    End Sub
+
+    Private Sub RaiseViewerSwitch()
+        SuperTabItemViewer_Click(Me, EventArgs.Empty)
+    End Sub
+
+    Private Sub RaiseViewerReload()
+        CheckBoxViewerNonZeroOnly_CheckedChanged(Me, EventArgs.Empty)
+    End Sub
+
+    'The OK button: the monitor closes
+    Private Sub UsersPasswordChangedFileEveryThing2Clean()
+        Me.Close()
+    End Sub
 End Class

@@ -39,7 +39,7 @@ Public Class frmResaveCredentials
     Private Sub frmResaveCredentials_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             ' If the user name cannot be read, the ID is left blank for the user to fill in.
-            Me.TextBoxID.Text = Nz(Environment.UserDomainName) & "\" & Nz(Environment.UserName)
+            Me.TextBoxID.Text = FixNull(Environment.UserDomainName) & "\" & FixNull(Environment.UserName)
         Catch ex As Exception
             Me.TextBoxID.Text = ""
         End Try
@@ -64,7 +64,7 @@ Public Class frmResaveCredentials
                         Using oTF As TaskFolder = oTS.RootFolder
                             Using oTC As TaskCollection = oTF.Tasks
                                 For Each oTask As Microsoft.Win32.TaskScheduler.Task In oTC
-                                    oFiles.Add(Nz(oTask.Name))
+                                    oFiles.Add(FixNull(oTask.Name))
                                     ' Each task is disposed as soon as its name is read. A failure
                                     ' here is ignored so one bad task does not stop the listing.
                                     Try
@@ -142,7 +142,7 @@ Public Class frmResaveCredentials
                                     ' count.
                                     If oTask.Name.StartsWith(taskStartsWithID, StringComparison.OrdinalIgnoreCase) Then
                                         iCount += 1
-                                        Dim strStatus As String = "Updating task " & Trim(Nz(oTask.Name)) & " (" & iCount.ToString() & ")"
+                                        Dim strStatus As String = "Updating task " & Trim(FixNull(oTask.Name)) & " (" & iCount.ToString() & ")"
                                         sbLog.Append(Now.ToString("yyyy-MM-dd HH:mm:ss") & vbTab & strStatus & vbCrLf)
                                         Try
                                             If Not Me.IsDisposed AndAlso Me.IsHandleCreated Then
@@ -175,7 +175,7 @@ Public Class frmResaveCredentials
                                             iUpdated += 1
                                         Catch ex As Exception
                                             iFailed += 1
-                                            sbLog.Append(Now.ToString("yyyy-MM-dd HH:mm:ss") & " - Failed to update credential for task " & Trim(Nz(oTask.Name)) & " - " & ex.Message & vbCrLf)
+                                            sbLog.Append(Now.ToString("yyyy-MM-dd HH:mm:ss") & " - Failed to update credential for task " & Trim(FixNull(oTask.Name)) & " - " & ex.Message & vbCrLf)
                                         End Try
                                     Else
                                         ' Non-matching tasks are disposed too, so nothing is held
@@ -241,7 +241,7 @@ Public Class frmResaveCredentials
         Me.UseWaitCursor = False
         Me.strSessionLog = strSessionLog & " - everything done"
         stLogFileName = kkGetLogFileName()
-        If kkWriteTextFile(stLogFileName, strSessionLog) Then
+        If kkSaveToTextFileSimple(stLogFileName, strSessionLog) Then
             AddLogFileEntry(stLogFileName)
         End If
     End Sub
@@ -294,8 +294,21 @@ Public Class frmResaveCredentials
         Dim stLogFileName As String = kkGetLogFileName()
         ' Writes the names from the last preview, which is empty until a prefix has matched
         ' against a loaded list.
-        If kkWriteTextFile(stLogFileName, strFileList) Then
+        If kkSaveToTextFileSimple(stLogFileName, strFileList) Then
             AddLogFileEntry(stLogFileName)
         End If
+    End Sub
+
+    Private ReadOnly _lstLogFiles As New List(Of String)
+
+    'The dialog's log file, in the temporary folder
+    Private Function kkGetLogFileName() As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), "ResaveCredentials.log")
+    End Function
+
+    'Records a written log file and names it in the status
+    Private Sub AddLogFileEntry(ByVal strLogFileName As String)
+        If Not _lstLogFiles.Contains(strLogFileName) Then _lstLogFiles.Add(strLogFileName)
+        Me.LabelStatus.Text = Me.LabelStatus.Text & vbCrLf & "Log file: " & strLogFileName
     End Sub
 End Class

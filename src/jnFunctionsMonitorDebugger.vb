@@ -371,4 +371,54 @@ Bailout:
         End Try
     End Function
 
+    Public Const strSlash As String = "\"
+    Public Const strTab As String = vbTab
+    Public Const strCR As String = vbCr
+    Public Const strLF As String = vbLf
+    Public Const strCRLF As String = vbCrLf
+    Public Const strCRt As String = vbTab
+    'The line-break marker that a batch backup line holds in place of a real line break
+    Public Const strCRLF2c As String = "<crlf>"
+    Public Const strCSV As String = ","
+    Public Const strQuote1 As String = """"
+    Public Const strQuote1Comma1Quote1 As String = ""","""
+
+    Public Sub jnBeep()
+        Beep()
+    End Sub
+
+    'Last word of a string, e.g. the last folder of a path split at the slash
+    Public Function jnGetLastWordInStringDelimitedByCharacter(ByVal strStringIn As String, ByVal chrDelimiter() As Char) As String
+        Dim strWords() As String = strStringIn.Split(chrDelimiter)
+        Return strWords(strWords.Length - 1)
+    End Function
+
+    Public Function jnRemoveTrailingSlashFromDirectoryIfExists(ByVal strDirectory As String) As String
+        If strDirectory.EndsWith(strSlash) Then
+            Return strDirectory.Substring(0, strDirectory.Length - 1)
+        End If
+        Return strDirectory
+    End Function
+
+    Public Function jnAddTrailingSlashToDirectoryIfDoesntExist(ByVal strDirectory As String) As String
+        If Not strDirectory.EndsWith(strSlash) Then
+            Return strDirectory & strSlash
+        End If
+        Return strDirectory
+    End Function
+
+    'Split a string by a delimiter string rather than by a character
+    Public Function jnSplitBySubstring(ByVal strStringIn As String, ByVal strDelimiter As String, ByVal oOptions As RegexOptions) As String()
+        Return Regex.Split(strStringIn, Regex.Escape(strDelimiter), oOptions)
+    End Function
+
+    Public Function jnGetFiles(ByVal strDirectory As String, ByVal strPattern As String) As System.IO.FileInfo()
+        Return New System.IO.DirectoryInfo(strDirectory).GetFiles(strPattern)
+    End Function
+
+    'A date as a US date string, e.g. 12/15/2026
+    Public Function jnUS_DateFormat_FromDate(ByVal dtDate As Date) As String
+        Return dtDate.ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture)
+    End Function
+
 End Module
