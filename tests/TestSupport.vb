@@ -48,7 +48,7 @@ Public Class Machine
 
     Public ReadOnly Property BatchFolder As String
         Get
-            Return Monitor.LabelBatchLogFileDirectory.Text.Replace("\"c, "/"c)
+            Return Monitor.LabelBatchLogFileDirectory.Text.Replace("\"c, "/"c).Replace("//", "/")
         End Get
     End Property
 
@@ -62,7 +62,7 @@ Public Class Machine
     Public Function Opened() As String()
         Pump(300)
         Dim strFile As String = Path.Combine(Root, "opened.txt")
-        Return If(File.Exists(strFile), File.ReadAllLines(strFile), New String() {})
+        Return If(File.Exists(strFile), File.ReadAllLines(strFile).Select(Function(s) Text.RegularExpressions.Regex.Replace(s, "(?<!:)//", "/")).ToArray(), New String() {})
     End Function
 
     Public Sub WriteFile(ByVal strPath As String, ParamArray strLines() As String)
@@ -102,7 +102,7 @@ Public Class Machine
     End Sub
 
     Public Shared Function Rows(ByVal oGrid As DataGridView) As String()
-        Return oGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.FormattedValue)))).ToArray()
+        Return oGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) Trim(CStr(c.FormattedValue))))).ToArray()
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
