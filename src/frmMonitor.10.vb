@@ -11,7 +11,7 @@ Partial Public Class frmMonitor
     Inherits Office2007Form
 
     ''' <summary>
-    ''' Clicks during a load are not run now. The grid id is saved here and run by PendingTabLoad
+    ''' Clicks during a load are not run now. The grid id is saved here and run by RunPendingTabLoad
     ''' once the Finally block below clears the busy flag.
     ''' </summary>
     Private Sub SuperTabItemEventServer_Click(sender As Object, e As EventArgs) Handles SuperTabItemEventServer.Click

@@ -489,13 +489,13 @@ Partial Class frmMonitor
         'Label2
         '
         Me.Label2.Location = New System.Drawing.Point(64, 38)
-        Me.Label2.Size = New System.Drawing.Size(300, 20)
+        Me.Label2.Size = New System.Drawing.Size(250, 20)
         Me.Label2.Name = "Label2"
         '
         'LabelJNRRINILocation
         '
-        Me.LabelJNRRINILocation.Location = New System.Drawing.Point(370, 38)
-        Me.LabelJNRRINILocation.Size = New System.Drawing.Size(250, 20)
+        Me.LabelJNRRINILocation.Location = New System.Drawing.Point(320, 38)
+        Me.LabelJNRRINILocation.Size = New System.Drawing.Size(140, 20)
         Me.LabelJNRRINILocation.Name = "LabelJNRRINILocation"
         '
         'LabelRunAsAdministrator
