@@ -263,9 +263,9 @@ Partial Public Class frmMonitor
         Return ""
     End Function
 
-    'Before the viewer's log files are checked: their count, or why there are none
+    'The viewer's log files: their count, or why there are none
     Private Sub PopulateTabViewer(ByVal oForm As frmMonitor, ByVal oSender As Object)
-        LabelStatusViewer.Text = If(strViewerLoadError <> "", strViewerLoadError, "Checking " & aArrayListGoodBadViewer.Count.ToString() & " log files...")
+        LabelStatusViewer.Text = If(strViewerLoadError <> "", strViewerLoadError, "Log files: " & aArrayListGoodBadViewer.Count.ToString())
     End Sub
 
     'The date and name of the oldest or newest file of a run's folder, "" when it has none

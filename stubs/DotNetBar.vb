@@ -81,6 +81,7 @@ Namespace DevComponents.DotNetBar
             Set(value As Control)
                 _AttachedControl = value
                 If TypeOf value Is SuperTabControlPanel Then CType(value, SuperTabControlPanel).TabItem = Me
+                If Owner IsNot Nothing Then value.Visible = (Owner.SelectedTab Is Me)
             End Set
         End Property
 
