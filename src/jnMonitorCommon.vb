@@ -280,9 +280,9 @@ Module jnMonitorCommon
     'name padded to 30, its time, tab, instance, tab, highlight)
     Public Sub SetItemInArrarListWithSeparator(ByVal aArrayList As ArrayList, ByVal intIndex As Integer, ByVal strName As String, ByVal strValue As String)
         Dim strFile As String = Split(CStr(aArrayList(intIndex)), strTab).Last
-        Dim strFolder As String = strFile.Substring(0, strFile.Length - GetFilenameFromUNCFilename(strFile, False).Length)
-        aArrayList(intIndex) = Tuple.Create(intIndex, strFolder & strName,
-            GetFilenameFromUNCFilename(strFile, False).PadRight(30) & File.GetLastWriteTime(strFile).ToString("yyyy-MM-dd HH:mm:ss") & strTab & strName & strTab & strValue)
+        Dim strFileName As String = jnGetLastWordInStringDelimitedByCharacter(strFile, {"\"c, "/"c})
+        aArrayList(intIndex) = Tuple.Create(intIndex, strFile.Substring(0, strFile.Length - strFileName.Length) & strName,
+            strFileName.PadRight(30) & File.GetLastWriteTime(strFile).ToString("yyyy-MM-dd HH:mm:ss") & strTab & strName & strTab & strValue)
     End Sub
 
     'Good image for a row that waits for nothing or is whitelisted, bad for the rest
