@@ -296,6 +296,7 @@ Public Class frmResaveCredentials
         ' against a loaded list.
         If kkSaveToTextFileSimple(stLogFileName, strFileList) Then
             AddLogFileEntry(stLogFileName)
+            CommonCoreLibrary.ShellExecute(stLogFileName)
         End If
     End Sub
 

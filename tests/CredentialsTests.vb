@@ -46,8 +46,10 @@ Public Class CredentialsTests
             Assert.Contains("UserId=DOMAIN\old", File.ReadAllLines(Path.Combine(m.Tasks, "Other.task")))
             Dim strLog As String = d.LabelStatus.Text.Split({"Log file: "}, StringSplitOptions.None)(1)
             Assert.Contains("- 2 scheduled tasks updated. - everything done", File.ReadAllText(strLog))
+            Assert.Empty(m.Opened())
             d.JnButtonControlFileList.PerformClick()
             Assert.Equal("ClaimPatDaily" & vbCrLf & "claimpatHourly" & vbCrLf & vbCrLf & "Matches: 2", File.ReadAllText(strLog).TrimEnd())
+            Assert.Equal({strLog}, m.Opened())
             d.Close()
         End Using
     End Sub

@@ -19,6 +19,10 @@ Public Class MonitorTests
             Assert.True(f.TimerUpdate.Enabled)
             Assert.EndsWith("Administrator", f.LabelRunAsAdministrator.Text)
             Assert.Equal(f.LabelBatchLogFileDirectory.Text & "\Backups", f.LabelBatchLocation.Text)
+            ' One counter a meter, each on its own viewer instance
+            Dim aCounters = CType(Machine.Field(f, "_aPerformanceCounterJobs"), PerformanceCounter())
+            Assert.Equal(Enumerable.Range(0, 20).Select(Function(i) "jnReportRunnerViewer" & If(i = 0, "", "#" & i)), aCounters.Select(Function(c) c.InstanceName))
+            Assert.Equal(20, aCounters.Distinct().Count())
         End Using
     End Sub
 
