@@ -594,6 +594,7 @@ Partial Class frmMonitor
         Me.SuperTabControlPanel1.Controls.Add(Me.LabelPleaseWaitProcess)
         Me.SuperTabControlPanel1.Controls.Add(Me.GroupBoxProcessRecycleManagement)
         Me.SuperTabControlPanel1.Controls.Add(Me.LabelBackground)
+        Me.SuperTabControlPanel1.Size = New System.Drawing.Size(1080, 594)
         Me.SuperTabControlPanel1.Name = "SuperTabControlPanel1"
         '
         'SuperTabItem1Processes
@@ -616,6 +617,7 @@ Partial Class frmMonitor
         Me.SuperTabControlPanel2.Controls.Add(Me.JnButtonControlUpdateTasks)
         Me.SuperTabControlPanel2.Controls.Add(Me.LabelPleaseWaitScheduler)
         Me.SuperTabControlPanel2.Controls.Add(Me.LabelBackgroundScheduler)
+        Me.SuperTabControlPanel2.Size = New System.Drawing.Size(1080, 594)
         Me.SuperTabControlPanel2.Name = "SuperTabControlPanel2"
         '
         'SuperTabItem2Scheduler
@@ -635,6 +637,7 @@ Partial Class frmMonitor
         Me.SuperTabControlPanel3.Controls.Add(Me.LabelPleaseWaitBatch)
         Me.SuperTabControlPanel3.Controls.Add(Me.DataGridViewDataCommonFolders)
         Me.SuperTabControlPanel3.Controls.Add(Me.LabelBackgroundBatchAnalysis)
+        Me.SuperTabControlPanel3.Size = New System.Drawing.Size(1080, 594)
         Me.SuperTabControlPanel3.Name = "SuperTabControlPanel3"
         '
         'SuperTabItem3Batch
@@ -653,6 +656,7 @@ Partial Class frmMonitor
         Me.SuperTabControlPanel4.Controls.Add(Me.TableLayoutPanelViewer)
         Me.SuperTabControlPanel4.Controls.Add(Me.DataGridViewX3Viewer)
         Me.SuperTabControlPanel4.Controls.Add(Me.LabelBackgroundViewerAnalysis)
+        Me.SuperTabControlPanel4.Size = New System.Drawing.Size(1080, 594)
         Me.SuperTabControlPanel4.Name = "SuperTabControlPanel4"
         '
         'SuperTabItemViewer
@@ -682,6 +686,7 @@ Partial Class frmMonitor
         Me.SuperTabControlPanel5.Controls.Add(Me.Label12)
         Me.SuperTabControlPanel5.Controls.Add(Me.DataGridViewX1)
         Me.SuperTabControlPanel5.Controls.Add(Me.LabelBackgroundBackups)
+        Me.SuperTabControlPanel5.Size = New System.Drawing.Size(1080, 594)
         Me.SuperTabControlPanel5.Name = "SuperTabControlPanel5"
         '
         'SuperTabItemBackups
@@ -701,6 +706,7 @@ Partial Class frmMonitor
         Me.SuperTabControlPanel6.Controls.Add(Me.LabelPleaseWaitEventServer)
         Me.SuperTabControlPanel6.Controls.Add(Me.DataGridViewX2EventServer)
         Me.SuperTabControlPanel6.Controls.Add(Me.LabelBackgroundEventServer)
+        Me.SuperTabControlPanel6.Size = New System.Drawing.Size(1080, 594)
         Me.SuperTabControlPanel6.Name = "SuperTabControlPanel6"
         '
         'SuperTabItemEventServer
@@ -1427,6 +1433,7 @@ Partial Class frmMonitor
         '
         'TextBoxReportRunnerInfo
         '
+        Me.TextBoxReportRunnerInfo.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.TextBoxReportRunnerInfo.Location = New System.Drawing.Point(424, 234)
         Me.TextBoxReportRunnerInfo.Size = New System.Drawing.Size(480, 330)
         Me.TextBoxReportRunnerInfo.Multiline = True
@@ -1492,6 +1499,7 @@ Partial Class frmMonitor
         '
         'TextBoxSchedulerAll
         '
+        Me.TextBoxSchedulerAll.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.TextBoxSchedulerAll.Location = New System.Drawing.Point(8, 28)
         Me.TextBoxSchedulerAll.Size = New System.Drawing.Size(340, 460)
         Me.TextBoxSchedulerAll.Multiline = True
@@ -1502,6 +1510,7 @@ Partial Class frmMonitor
         '
         'JnButtonCopyTaskSchedulerAll
         '
+        Me.JnButtonCopyTaskSchedulerAll.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.JnButtonCopyTaskSchedulerAll.Location = New System.Drawing.Point(8, 496)
         Me.JnButtonCopyTaskSchedulerAll.Size = New System.Drawing.Size(110, 32)
         Me.JnButtonCopyTaskSchedulerAll.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
@@ -1518,6 +1527,7 @@ Partial Class frmMonitor
         '
         'TextBoxUpcomingRuns
         '
+        Me.TextBoxUpcomingRuns.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.TextBoxUpcomingRuns.Location = New System.Drawing.Point(356, 28)
         Me.TextBoxUpcomingRuns.Size = New System.Drawing.Size(340, 460)
         Me.TextBoxUpcomingRuns.Multiline = True
@@ -1528,6 +1538,7 @@ Partial Class frmMonitor
         '
         'JnButtonCopyUpcomingRuns
         '
+        Me.JnButtonCopyUpcomingRuns.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.JnButtonCopyUpcomingRuns.Location = New System.Drawing.Point(356, 496)
         Me.JnButtonCopyUpcomingRuns.Size = New System.Drawing.Size(110, 32)
         Me.JnButtonCopyUpcomingRuns.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
@@ -1544,6 +1555,7 @@ Partial Class frmMonitor
         '
         'TextBoxMissedRunsAndFailures
         '
+        Me.TextBoxMissedRunsAndFailures.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.TextBoxMissedRunsAndFailures.Location = New System.Drawing.Point(704, 28)
         Me.TextBoxMissedRunsAndFailures.Size = New System.Drawing.Size(340, 460)
         Me.TextBoxMissedRunsAndFailures.Multiline = True
@@ -1554,6 +1566,7 @@ Partial Class frmMonitor
         '
         'JnButtonCopyMissesAndFailures
         '
+        Me.JnButtonCopyMissesAndFailures.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.JnButtonCopyMissesAndFailures.Location = New System.Drawing.Point(704, 496)
         Me.JnButtonCopyMissesAndFailures.Size = New System.Drawing.Size(110, 32)
         Me.JnButtonCopyMissesAndFailures.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
@@ -1563,6 +1576,7 @@ Partial Class frmMonitor
         '
         'btnSchedulerRefresh
         '
+        Me.btnSchedulerRefresh.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.btnSchedulerRefresh.Location = New System.Drawing.Point(8, 540)
         Me.btnSchedulerRefresh.Size = New System.Drawing.Size(110, 32)
         Me.btnSchedulerRefresh.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
@@ -1572,6 +1586,7 @@ Partial Class frmMonitor
         '
         'JnButtonControlUpdateTasks
         '
+        Me.JnButtonControlUpdateTasks.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.JnButtonControlUpdateTasks.Location = New System.Drawing.Point(126, 540)
         Me.JnButtonControlUpdateTasks.Size = New System.Drawing.Size(140, 32)
         Me.JnButtonControlUpdateTasks.ColorTable = DevComponents.DotNetBar.eButtonColor.OrangeWithBackground
@@ -1581,6 +1596,7 @@ Partial Class frmMonitor
         '
         'LabelPleaseWaitScheduler
         '
+        Me.LabelPleaseWaitScheduler.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.LabelPleaseWaitScheduler.Location = New System.Drawing.Point(280, 548)
         Me.LabelPleaseWaitScheduler.AutoSize = True
         Me.LabelPleaseWaitScheduler.Text = "Please wait..."
@@ -1646,6 +1662,7 @@ Partial Class frmMonitor
         '
         'DataGridViewDataCommonFolders
         '
+        Me.DataGridViewDataCommonFolders.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.DataGridViewDataCommonFolders.Location = New System.Drawing.Point(8, 150)
         Me.DataGridViewDataCommonFolders.Size = New System.Drawing.Size(1052, 430)
         Me.DataGridViewDataCommonFolders.AllowUserToAddRows = False
@@ -1774,6 +1791,7 @@ Partial Class frmMonitor
         'DataGridViewX3Viewer
         '
         Me.DataGridViewX3Viewer.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn2, Me.DataGridViewTextBoxColumn3, Me.DataGridViewTextBoxColumn5, Me.DataGridViewTextBoxColumn12})
+        Me.DataGridViewX3Viewer.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.DataGridViewX3Viewer.Location = New System.Drawing.Point(8, 308)
         Me.DataGridViewX3Viewer.Size = New System.Drawing.Size(1052, 270)
         Me.DataGridViewX3Viewer.AllowUserToAddRows = False
@@ -1942,15 +1960,16 @@ Partial Class frmMonitor
         '
         'Label12
         '
-        Me.Label12.Location = New System.Drawing.Point(740, 170)
-        Me.Label12.Size = New System.Drawing.Size(320, 20)
+        Me.Label12.Location = New System.Drawing.Point(8, 198)
+        Me.Label12.Size = New System.Drawing.Size(1052, 42)
         Me.Label12.Name = "Label12"
         '
         'DataGridViewX1
         '
         Me.DataGridViewX1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DTAndType, Me.FileName, Me.Result, Me.LogFileName})
-        Me.DataGridViewX1.Location = New System.Drawing.Point(8, 200)
-        Me.DataGridViewX1.Size = New System.Drawing.Size(1052, 380)
+        Me.DataGridViewX1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.DataGridViewX1.Location = New System.Drawing.Point(8, 242)
+        Me.DataGridViewX1.Size = New System.Drawing.Size(1052, 338)
         Me.DataGridViewX1.AllowUserToAddRows = False
         Me.DataGridViewX1.ReadOnly = True
         Me.DataGridViewX1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
@@ -2026,8 +2045,8 @@ Partial Class frmMonitor
         '
         'LabelStatusEventServer
         '
-        Me.LabelStatusEventServer.Location = New System.Drawing.Point(630, 36)
-        Me.LabelStatusEventServer.Size = New System.Drawing.Size(430, 40)
+        Me.LabelStatusEventServer.Location = New System.Drawing.Point(8, 68)
+        Me.LabelStatusEventServer.Size = New System.Drawing.Size(1052, 44)
         Me.LabelStatusEventServer.Name = "LabelStatusEventServer"
         '
         'LabelPleaseWaitEventServer
@@ -2041,8 +2060,9 @@ Partial Class frmMonitor
         'DataGridViewX2EventServer
         '
         Me.DataGridViewX2EventServer.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewTextBoxColumn1, Me.ResultES, Me.DataGridViewTextBoxColumn4})
-        Me.DataGridViewX2EventServer.Location = New System.Drawing.Point(8, 80)
-        Me.DataGridViewX2EventServer.Size = New System.Drawing.Size(1052, 500)
+        Me.DataGridViewX2EventServer.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.DataGridViewX2EventServer.Location = New System.Drawing.Point(8, 114)
+        Me.DataGridViewX2EventServer.Size = New System.Drawing.Size(1052, 466)
         Me.DataGridViewX2EventServer.AllowUserToAddRows = False
         Me.DataGridViewX2EventServer.ReadOnly = True
         Me.DataGridViewX2EventServer.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect

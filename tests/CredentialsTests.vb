@@ -26,6 +26,10 @@ Public Class CredentialsTests
                                          d.JnButtonCancel.PerformClick()
                                      End Sub
             oCancel.Start()
+            ' However many rows the status strip wraps to, the button stays on its page
+            f.lnkScheduledTaskReport.Text = New String("x"c, 150)
+            Machine.Pump(100)
+            Assert.InRange(f.JnButtonControlUpdateTasks.Bottom, 1, f.SuperTabControlPanel2.ClientSize.Height)
             f.JnButtonControlUpdateTasks.PerformClick()
             Assert.Equal(Environment.UserDomainName & "\" & Environment.UserName, strSeen)
             Assert.Empty(Application.OpenForms.OfType(Of frmResaveCredentials))

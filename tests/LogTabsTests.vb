@@ -38,14 +38,23 @@ Public Class LogTabsTests
         End Using
     End Sub
 
+    'A label shows its whole text when the text, wrapped to its width, fits its height
+    Private Shared Sub AssertShowsWhole(ByVal oLabel As Label)
+        Assert.InRange(TextRenderer.MeasureText(oLabel.Text, oLabel.Font, New Drawing.Size(oLabel.Width, 0), TextFormatFlags.WordBreak).Height, 1, oLabel.Height)
+    End Sub
+
     <Fact>
-    Public Sub BatchTab_WithoutTheDaysFolder_GivesTheLoadErrorOnTheGrid()
+    Public Sub BatchTab_WithoutTheDaysFolder_GivesTheLoadErrorOnTheGrid_AndEventServerNamesEachMissingFile()
         Using m As New Machine
             Dim f = m.Start()
             f.SuperTabItem3Batch.PerformClick()
             f.SuperTabItemBackups.PerformClick()
             Assert.StartsWith("An error occurred while loading the good / bad batch data." & vbCr & "The batch folder for ", f.Label12.Text)
             Assert.Equal(0, f.DataGridViewX1.Rows.Count)
+            AssertShowsWhole(f.Label12)
+            f.SuperTabItemEventServer.PerformClick()
+            Assert.Equal(3, f.LabelStatusEventServer.Text.Split({vbCrLf}, StringSplitOptions.None).Count(Function(s) s.EndsWith(" does not exist.")))
+            AssertShowsWhole(f.LabelStatusEventServer)
         End Using
     End Sub
 
