@@ -20,7 +20,7 @@ Partial Public Class frmMonitor
         End If
         SetToolStripText(CType(Me.ToolStripStatusLabelJobsMonitored, ToolStripStatusLabel), strViewerAppName)
         Dim strJobName As String = JOB_RUNNER_IDENTIFIER & strViewerAppName
-        strBatchLogFileDirectory = JOB_RUNNER_DEFAULT_LOG_FILE_LOCATION & "\" & strViewerAppName
+        strBatchLogFileDirectory = JOB_RUNNER_DEFAULT_LOG_FILE_LOCATION & "\" & Mid(strViewerAppName, Len(jnAddTrailingSlashToDirectoryIfDoesntExist(ProgramFilesx86())) + 1)
         strViewerLogFileDirectory = JOB_RUNNER_DEFAULT_LOG_FILE_LOCATION & "\" & SCHEDULER_VIEWER_APP_NAME
 
         SetToolStripText(CType(Me.ToolStripStatusLabelMonitorStatus, ToolStripStatusLabel), "Connecting to Performance Counters ... Please wait")

@@ -164,7 +164,7 @@ Partial Public Class frmMonitor
                 End Try
                 ' Re-enabled on both the success and error paths, whatever the performance test
                 ' mode.
-                Me.JnButtonControlUpdateTasks.Enabled = True
+                Me.btnSchedulerRefresh.Enabled = True
             End If
         End If
     End Sub

@@ -118,14 +118,13 @@ Partial Public Class frmMonitor
             If Not bArrayListGoodBadBatchLoaded Then
                 aArrayListGoodBadBatch.Clear()
                 strBatchLoadError = ""
-                ' The end-date string names the log subfolder. CStr of a date follows the current
-                ' culture, so the folder names must match that format.
-                Dim strLoadBatch1 = LoadGoodBadBatch(strBatchLogFileDirectory & "\" & strEndDateTime & "\", strStartDateTime, strEndDateTime)
+                ' The end date names the log subfolder, as yyyy-MM-dd: no time, no culture's separators.
+                Dim strLoadBatch1 = LoadGoodBadBatch(strBatchLogFileDirectory & "\" & Format(CDate(strEndDateTime), "yyyy-MM-dd") & "\", strStartDateTime, strEndDateTime)
                 Dim strLoadBatch = strLoadBatch1
 
                 ' The string from the first call is used only as error detail when this call
                 ' returns False. If that string is empty, the generic message is used instead.
-                If Not LoadGoodBadBatch(strBatchLogFileDirectory & "\" & strEndDateTime & "\", strStartDateTime, strEndDateTime, aArrayListGoodBadBatch) Then
+                If Not LoadGoodBadBatch(strBatchLogFileDirectory & "\" & Format(CDate(strEndDateTime), "yyyy-MM-dd") & "\", strStartDateTime, strEndDateTime, aArrayListGoodBadBatch) Then
                     If Not strLoadBatch1 = "" Then
                         strBatchLoadError = "An error occurred while loading the good / bad batch data." & vbCr & strLoadBatch
                         If Not strLastLoadErrorMessage = "" Then

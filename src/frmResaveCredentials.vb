@@ -117,6 +117,7 @@ Public Class frmResaveCredentials
         Me.LabelStatus.Text = "Changing the saved credentials for the AE Scheduled Tasks..."
         Me.strSessionLog = strSessionLog & vbCrLf & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbTab & Me.LabelStatus.Text & " ..."
         Me.UseWaitCursor = True
+        Me.JnButtonUpdate.Enabled = False
         Dim strPassword As String = password
         ' An ID ending in "$" is accepted without a password, and Nothing is then sent as the
         ' password when the task is registered.
@@ -239,6 +240,7 @@ Public Class frmResaveCredentials
             End If
         End If
         Me.UseWaitCursor = False
+        Me.JnButtonUpdate.Enabled = True
         Me.strSessionLog = strSessionLog & " - everything done"
         stLogFileName = kkGetLogFileName()
         If kkSaveToTextFileSimple(stLogFileName, strSessionLog) Then

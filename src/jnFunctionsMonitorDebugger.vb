@@ -29,7 +29,7 @@ Module jnFunctionsMonitorDebugger
         End If
 
         Try
-            Using sr As New System.IO.StreamReader(System.IO.File.Open(strFileName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite))
+            Using sr As New System.IO.StreamReader(System.IO.File.Open(strFileName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite), System.Text.Encoding.Default, True)
                 strReturnString = sr.ReadToEnd()
                 bReadOK = True
             End Using

@@ -3,7 +3,7 @@ Imports System.Reflection
 Public Class LogTabsTests
 
     Private Shared Function DateFolder(ByVal m As Machine) As String
-        Return Path.Combine(m.BatchFolder, CStr(Today & " " & "23:59"))
+        Return Path.Combine(m.BatchFolder, Today.ToString("yyyy-MM-dd"))
     End Function
 
     'A day of batch entries: one backup found, one missing, one not named

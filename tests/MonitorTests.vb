@@ -10,7 +10,7 @@ Public Class MonitorTests
             m.WriteTask("Other", "C:\other.exe", "1.00:00:00")
             Dim f = m.Start()
             Assert.Equal(6, f.SuperTabControlEventServer.Tabs.Count)
-            Assert.EndsWith("ReportRunner\\jn\ReportRunner\ReportRunnerViewer", f.LabelBatchLogFileDirectory.Text)
+            Assert.EndsWith("ReportRunner\jn\ReportRunner\ReportRunnerViewer", f.LabelBatchLogFileDirectory.Text)
             Assert.EndsWith("ReportRunner\ReportRunnerViewer", f.LabelViewerLogFileDirectory.Text)
             Assert.Equal("\jn\ReportRunner\ReportRunnerViewer", f.ToolStripStatusLabelJobsMonitored.Text)
             Assert.Equal("ReportViewer", f.lnkScheduledTaskReport.Text)
