@@ -1,4 +1,4 @@
-Imports jnWindowsControlsLibrary46
+Imports jnWindowsControlsLibrary
 Imports System.IO
 Imports Microsoft.Win32.TaskScheduler
 Imports System.Management
