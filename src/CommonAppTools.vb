@@ -125,14 +125,14 @@ Namespace Tools
     End Class
 End Namespace
 
-Module HelperModule53
+Module ViewerGridLoad
 
     Public Function IsClosingFromMainMonitor(ByVal oForm As frmMonitor) As Boolean
         Return oForm.IsDisposed OrElse oForm.Disposing OrElse GetClosing(oForm)
     End Function
 
     'Ends a grid load: the load that was asked for meanwhile runs next
-    Public Sub FormSliderCodeEnd(ByVal oForm As frmMonitor)
+    Public Sub RunPendingLoad(ByVal oForm As frmMonitor)
         oForm.RunPendingTabLoad()
     End Sub
 

@@ -73,11 +73,11 @@ Partial Public Class frmMonitor
                     ' part equals "ERROR", in any case. Every other entry is tagged UnKnown.
                     If Not ValidDateFormat(strType) = True Then
                         Dim bReturnStatusOK As Boolean = True
-                        Dim strLinuxFix = StringSplit(strType, "|", 3, bReturnStatusOK)
+                        Dim strTag = StringSplit(strType, "|", 3, bReturnStatusOK)
                         If Not bReturnStatusOK Then
                             strCategory = ResMan.GetString("UnKnown")
                         Else
-                            If UCase(strLinuxFix) = "ERROR" Then
+                            If UCase(strTag) = "ERROR" Then
                                 strCategory = ResMan.GetString("Error")
                             Else
                                 strCategory = ResMan.GetString("UnKnown")

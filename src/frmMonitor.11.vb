@@ -66,7 +66,7 @@ Partial Public Class frmMonitor
                 aArrayListGoodBadViewer.Clear()
                 strViewerLoadError = ""
                 If LoadGoodServers("Viewer", strViewerLogFileDirectory, aArrayListGoodBadViewer) = False Then
-                    If DoesExcelFileExist(strViewerLogFileDirectory) = True Then
+                    If DoesFileOrDirectoryExist(strViewerLogFileDirectory) = True Then
                         strViewerLoadError = String.Format("No Log files in Log Directory: {0}.", strViewerLogFileDirectory)
                     End If
                 End If
@@ -122,7 +122,7 @@ Partial Public Class frmMonitor
 
                     ' Each entry is overwritten in place with its short name and highlight prefix
                     ' before the grid is bound.
-                    SetItemInArrarListWithSeparator(aArrayListGoodBadViewer, i, GetShortInstanceName(aArrayListGoodBadViewer(i)), HighlightMe_FirstFileInLogFolder & strDateLogFileUpdated)
+                    SetItemInArrayListWithSeparator(aArrayListGoodBadViewer, i, GetShortInstanceName(aArrayListGoodBadViewer(i)), HighlightMe_FirstFileInLogFolder & strDateLogFileUpdated)
 
                 Next
                 bArrayListGoodBadViewerLoaded = True
@@ -139,7 +139,7 @@ Partial Public Class frmMonitor
 
             GetTotalsFromDataGridView(TableLayoutPanelViewer, DataGridViewXViewer, LabelXLastCheckCount_Viewer, ColumnImage_ViewerServerCol, PictureBoxImage_Viewer)
 
-            SetDecirsionNotification(TableLayoutPanelViewer, LabelXDateRunReportTimeDelta, DataGridViewXViewer, "First*File*", DataGridViewTextBoxColumn12, LabelXLastCheck_Viewer, LabelXLastCheckCount_Viewer, "Tries:", ToolTipSinceLastChecked)
+            SetDecisionNotification(TableLayoutPanelViewer, LabelXDateRunReportTimeDelta, DataGridViewXViewer, "First*File*", DataGridViewTextBoxColumn12, LabelXLastCheck_Viewer, LabelXLastCheckCount_Viewer, "Tries:", ToolTipSinceLastChecked)
 
             ProgressBarViewer.Value = (8 / 8) * 100
 
@@ -164,7 +164,7 @@ Partial Public Class frmMonitor
             Try
                 Select Case iTab
                     Case 1
-                        BeginInvoke(New CompletionCallback(AddressOf RaiseViewerRefresh))
+                        BeginInvoke(New CompletionCallback(AddressOf RaiseSelectedTabRefresh))
                     Case 2
                         BeginInvoke(New CompletionCallback(AddressOf RaiseViewerSwitch))
                     Case 3

@@ -26,7 +26,7 @@ Partial Public Class frmMonitor
 
             For jj As Integer = (aArrayListGoodBadViewer.Count - 1) To 0 Step -1
 
-                Dim aEDIncCount As String()
+                Dim aRow As String()
 
                 ' Updates progress every 100 items and on the first item. For example, with Count
                 ' 250 and jj 199, it shows 50/250.
@@ -42,7 +42,7 @@ Partial Public Class frmMonitor
                 ' Keeps the form responsive during a long load and lets a close stop the loop
                 ' early. Re-entrant refreshes are blocked by _bGridLoadBusy.
                 Application.DoEvents()
-                If HelperModule53.IsClosingFromMainMonitor(Me) Then
+                If ViewerGridLoad.IsClosingFromMainMonitor(Me) Then
                     Exit For
                 End If
 
@@ -55,10 +55,10 @@ Partial Public Class frmMonitor
                                 Strings.Left(DirectCast(aArrayListGoodBadViewer.Item(jj), System.Tuple(Of Integer, String, String)).Item3, 19)
 
                 strNewestOfARun =
-                                Strings.Left(jnSortableDirectoryInfoHeavyLight(DirectCast(aArrayListGoodBadViewer.Item(jj), System.Tuple(Of Integer, String, String)).Item2, False).ToString, 19)
+                                Strings.Left(jnOldestOrNewestFileOfFolder(DirectCast(aArrayListGoodBadViewer.Item(jj), System.Tuple(Of Integer, String, String)).Item2, False).ToString, 19)
 
                 strOldestOfARun =
-                                Strings.Left(jnSortableDirectoryInfoHeavyLight(DirectCast(aArrayListGoodBadViewer.Item(jj), System.Tuple(Of Integer, String, String)).Item2, True).ToString, 19)
+                                Strings.Left(jnOldestOrNewestFileOfFolder(DirectCast(aArrayListGoodBadViewer.Item(jj), System.Tuple(Of Integer, String, String)).Item2, True).ToString, 19)
 
 
                 ' Takes characters 31 to 48 of Item3. If Item3 is shorter than 48 characters, this
@@ -80,13 +80,13 @@ Partial Public Class frmMonitor
                     bAddTheLine = True
                 End If
 
-                aEDIncCount = {strMostRecentFileDate, strMostRecentFileInfoString, strOldestOfARun, strNewestOfARun}
+                aRow = {strMostRecentFileDate, strMostRecentFileInfoString, strOldestOfARun, strNewestOfARun}
 
                 If bAddTheLine Then
-                    Dim index As Integer = DataGridViewX3Viewer.Rows.Add(aEDIncCount)
+                    Dim index As Integer = DataGridViewX3Viewer.Rows.Add(aRow)
                 End If
 
-                aEDIncCount = Nothing
+                aRow = Nothing
             Next
 
             ' Rows are added newest-index first, but this sort by the date text sets the final
@@ -145,7 +145,7 @@ Partial Public Class frmMonitor
             JnButtonRefreshViewer.Enabled = True
             CheckBoxViewerShowNonZero.Enabled = True
 
-            HelperModule53.FormSliderCodeEnd(Me)
+            ViewerGridLoad.RunPendingLoad(Me)
 
         End Try
 

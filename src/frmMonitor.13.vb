@@ -9,7 +9,7 @@ Imports Singletons
 Partial Public Class frmMonitor
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Partial Friend NotInheritable Class GridState
+    Partial Friend NotInheritable Class ProcessInfoState
 
         Friend Sub CollectProcessInfo()
 
@@ -99,14 +99,14 @@ Partial Public Class frmMonitor
 
                 ' Stale pids are gathered first and removed in a second pass, so the cache's key
                 ' collection is not changed while it is being enumerated.
-                Dim lCachedPidsNotInLooseCachedList As New List(Of String)
+                Dim lCachedPidsNotExecuting As New List(Of String)
                 For Each sCachedPid As String In Monitor._oProcessInfoCache.Keys
                     If lExecutingPids.Contains(sCachedPid) Then
                         Continue For
                     End If
-                    lCachedPidsNotInLooseCachedList.Add(sCachedPid)
+                    lCachedPidsNotExecuting.Add(sCachedPid)
                 Next
-                For Each sCachedPid As String In lCachedPidsNotInLooseCachedList
+                For Each sCachedPid As String In lCachedPidsNotExecuting
                     'Cached pid, however it is no longer executing
                     Monitor._oProcessInfoCache.Remove(sCachedPid)
                 Next
@@ -134,7 +134,7 @@ Partial Public Class frmMonitor
 
     Friend NotInheritable Class RefreshCallbackState
         Public Report As String
-        Public Owner As GridState
+        Public Owner As ProcessInfoState
 
         ''' <summary>
         ''' Copies only Report; Owner must be assigned afterwards.

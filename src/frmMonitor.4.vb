@@ -41,7 +41,7 @@ Partial Public Class frmMonitor
       Application.DoEvents()
 
       ' Do not overwrite an active user message
-      If UserMessageVisibleGet() OrElse ReportCRNFMaxIterationsExceededVisibleGet() Then
+      If UserMessageVisibleGet() OrElse StatusErrorVisibleGet() Then
         Exit Sub
       End If
 
@@ -62,7 +62,7 @@ Partial Public Class frmMonitor
       ' The automatic action is still attempted after a failed refresh. Any error here is
       ' swallowed so the timer handler never throws.
       Try
-        If UserMessageVisibleGet() OrElse ReportCRNFMaxIterationsExceededVisibleGet() Then
+        If UserMessageVisibleGet() OrElse StatusErrorVisibleGet() Then
           Exit Sub
         End If
 
@@ -170,7 +170,7 @@ Partial Public Class frmMonitor
     Me.PanelMeterUsedPhysicalMemory.Height = CInt((8208 - _PercentPhysicalMemoryUsed) / 8212 * 8220)
     Me.LabelUsedPhysicalMemory.Text = 10347 & _PercentPhysicalMemoryUsed & 10350
 
-    jnSetFileSizeStatisticsAreaTransfer()
+    jnSetMemorySizesToolTip()
   End Sub
 
 
@@ -268,7 +268,7 @@ Partial Public Class frmMonitor
 
   Private Sub JnButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonOK.Click
     JnButtonStartStop.Refresh()
-    UsersPasswordChangedFileEveryThing2Clean()
+    CloseMonitor()
   End Sub
 
 #End Region

@@ -43,7 +43,7 @@ Partial Public Class frmMonitor
 
         ' Without protected mode this only warns and clears the debug checkbox; the load still
         ' continues.
-        If Not ppuMADebug() Then
+        If Not IsProtectedModeActivated() Then
             Me.chkBoxDebugMode.Checked = False
             Dim response As DialogResult = MessageBox.Show("Protected mode has not been activated." + ControlChars.NewLine + "Users will be able to change behavior of scheduled tasks toO/S builtin user account !" + ControlChars.NewLine + ControlChars.NewLine + "To activate protected mode - include following entry in your application's config file:" + ControlChars.NewLine + ControlChars.NewLine + "   <appSettings>  " + ControlChars.NewLine + "       <add key=""ph88888"" value=*  /> " + ControlChars.NewLine + "   </appSettings>" + ControlChars.NewLine + ControlChars.NewLine + _
             "E.g. Specific users will be admitted to administration screens only.", "Protected Mode not activated", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -63,11 +63,11 @@ Partial Public Class frmMonitor
         For i As Integer = 1 To _aPerformanceCounterJobs.Length
             Dim strInstanceName As String
             ' The first counter uses the bare instance name. Later ones append "#" and
-            ' FormatDate(i - 1); for example, i = 3 passes 2.
+            ' FormatInstanceNumber(i - 1); for example, i = 3 passes 2.
             If i = 1 Then
                 strInstanceName = JOB_RUNNER_IDENTIFIER & SCHEDULER_VIEWER_APP_NAME
             Else
-                strInstanceName = JOB_RUNNER_IDENTIFIER & SCHEDULER_VIEWER_APP_NAME & "#" & FormatDate(i - 1)
+                strInstanceName = JOB_RUNNER_IDENTIFIER & SCHEDULER_VIEWER_APP_NAME & "#" & FormatInstanceNumber(i - 1)
             End If
             _aPerformanceCounterJobs(i - 1).InstanceName = strInstanceName
             _aJobMeterToolTipTexts(i - 1) = ""
@@ -75,7 +75,7 @@ Partial Public Class frmMonitor
             ' load, so readers of this array must check each entry for Nothing.
             Try
                 _aPerformanceCounterJobPIDs(i - 1) = _
-                 New System.Diagnostics.PerformanceCounter(DOT_NET_CLR + DEF_LABEL_SUFFIX + "Lookup", appconfig_mutex + DEF_LABEL_SUFFIX + "Registry", strInstanceName, True)
+                 New System.Diagnostics.PerformanceCounter(DOT_NET_CLR + DEF_LABEL_SUFFIX + "Lookup", PROCESS_ID + DEF_LABEL_SUFFIX + "Registry", strInstanceName, True)
             Catch exc As Exception
                 _aPerformanceCounterJobPIDs(i - 1) = Nothing
             End Try

@@ -8,7 +8,7 @@ Partial Public Class frmMonitor
 
 #Region "Form Events and Functions"
     Private Sub frmMonitor_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        PreformInitialApplicationSteps(Me, Nothing)
+        PerformInitialApplicationSteps(Me, Nothing)
     End Sub
 
     Private Sub frmMonitor_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
@@ -152,7 +152,7 @@ Partial Public Class frmMonitor
     End Function
 
     Private Sub ListProcessInformation()
-        Dim loState As New GridState()
+        Dim loState As New ProcessInfoState()
         loState.Monitor = Me
         ' Reset on every call, so the count covers only this scan.
         _TotalReportRunnerProcessesRunning = 0
@@ -205,7 +205,7 @@ Partial Public Class frmMonitor
         End If
     End Sub
 
-    Partial Friend Class GridState
+    Partial Friend Class ProcessInfoState
         Public ProcessInfos As List(Of Tuple(Of Integer, String, String))
         Public Monitor As frmMonitor
     End Class

@@ -58,7 +58,7 @@ Partial Public Class frmMonitor
         End Try
     End Sub
 
-    Private Sub TextBoxCopyMissedRunsAndFailures_TextChanged(sender As Object, e As EventArgs) Handles JnButtonCopyMissesAndFailures.Click
+    Private Sub JnButtonCopyMissesAndFailures_Click(sender As Object, e As EventArgs) Handles JnButtonCopyMissesAndFailures.Click
         Try
 
             Clipboard.SetText(TextBoxMissedRunsAndFailures.Text)

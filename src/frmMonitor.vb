@@ -178,7 +178,7 @@ Partial Public Class frmMonitor
     ''' After the window is shown: starts the timer, loads the tab selected at start and tells
     ''' whether the monitor runs as an administrator.
     ''' </summary>
-    Private Sub PreformInitialApplicationSteps(ByVal oForm As frmMonitor, ByVal oArgs As Object)
+    Private Sub PerformInitialApplicationSteps(ByVal oForm As frmMonitor, ByVal oArgs As Object)
         oForm.TimerUpdate.Enabled = True
         oForm.LabelRunAsAdministrator.Text = If(oForm.IsRunningAsAdministrator(), "Running as Administrator", "Not running as Administrator")
         oForm.SuperTabControlEventServer.SelectedTab.PerformClick()
@@ -222,7 +222,7 @@ Partial Public Class frmMonitor
     End Function
 
     'The status strip shows an error of the timer
-    Private Function ReportCRNFMaxIterationsExceededVisibleGet() As Boolean
+    Private Function StatusErrorVisibleGet() As Boolean
         Return ToolStripStatusLabelStatus.Text <> ""
     End Function
 
@@ -231,7 +231,7 @@ Partial Public Class frmMonitor
     End Sub
 
     'The physical memory and page file sizes, on the memory meter's tooltip
-    Private Sub jnSetFileSizeStatisticsAreaTransfer()
+    Private Sub jnSetMemorySizesToolTip()
         Dim strSizes As String = "Physical memory: " & Math.Round(_AvailablePhysicalMemory / 1024 ^ 3, 1).ToString() & " of " & Math.Round(_TotalPhysicalMemory / 1024 ^ 3, 1).ToString() & " GB free" & vbCrLf &
             "Page file: " & _PercentUsedPage.ToString() & "% of " & Math.Round(_TotalPageFileSize / 1024 ^ 3, 1).ToString() & " GB used"
         _oJobMeterToolTip.SetToolTip(PanelMeterUsedPhysicalMemory, strSizes)
@@ -269,14 +269,14 @@ Partial Public Class frmMonitor
     End Sub
 
     'The date and name of the oldest or newest file of a run's folder, "" when it has none
-    Private Function jnSortableDirectoryInfoHeavyLight(ByVal strFolder As String, ByVal bOldest As Boolean) As String
+    Private Function jnOldestOrNewestFileOfFolder(ByVal strFolder As String, ByVal bOldest As Boolean) As String
         If Not jnDirectoryExists(strFolder) OrElse jnIsDirectoryEmpty(strFolder) Then Return ""
         Dim strFile As String = CStr(jnLoadAndSortDirectoryFiles(strFolder, Not bOldest)(0))
         Return IO.File.GetLastWriteTime(strFile).ToString("yyyy-MM-dd HH:mm:ss") & " " & GetShortInstanceName(strFile)
     End Function
 
     'Pending loads (RunPendingTabLoad): 1 loads the tab in view again
-    Private Sub RaiseViewerRefresh()
+    Private Sub RaiseSelectedTabRefresh()
         SuperTabControlEventServer.SelectedTab.PerformClick()
     End Sub
 
@@ -289,7 +289,7 @@ Partial Public Class frmMonitor
     End Sub
 
     'The OK button: the monitor closes
-    Private Sub UsersPasswordChangedFileEveryThing2Clean()
+    Private Sub CloseMonitor()
         Me.Close()
     End Sub
 End Class

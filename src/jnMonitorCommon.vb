@@ -15,7 +15,7 @@ Module jnMonitorCommon
     'The process-id counter: category and counter names
     Public Const DOT_NET_CLR As String = ".NET CLR"
     Public Const DEF_LABEL_SUFFIX As String = " "
-    Public Const appconfig_mutex As String = "Process ID"
+    Public Const PROCESS_ID As String = "Process ID"
 
     'Grid ids, also queued as the pending tab load (see frmMonitor.RunPendingTabLoad)
     Public Const mintJNGridEventServer As Integer = 1
@@ -80,12 +80,12 @@ Module jnMonitorCommon
     End Function
 
     'Protected mode: the application's config holds the key that the load's warning names
-    Public Function ppuMADebug() As Boolean
+    Public Function IsProtectedModeActivated() As Boolean
         Return ConfigurationManager.AppSettings("ph88888") IsNot Nothing
     End Function
 
     'The instance number of a counter, e.g. 2 for the third
-    Public Function FormatDate(ByVal intInstance As Integer) As String
+    Public Function FormatInstanceNumber(ByVal intInstance As Integer) As String
         Return intInstance.ToString()
     End Function
 
@@ -242,7 +242,7 @@ Module jnMonitorCommon
         CommonCoreLibrary.ShellExecute(strFileName)
     End Sub
 
-    Public Function DoesExcelFileExist(ByVal strPath As String) As Boolean
+    Public Function DoesFileOrDirectoryExist(ByVal strPath As String) As Boolean
         Return jnDirectoryExists(strPath) OrElse jnFileNameExists(strPath)
     End Function
 
@@ -278,7 +278,7 @@ Module jnMonitorCommon
 
     'Turns a viewer log entry (time, tab, path) into (index, the instance's run folder, the file
     'name padded to 30, its time, tab, instance, tab, highlight)
-    Public Sub SetItemInArrarListWithSeparator(ByVal aArrayList As ArrayList, ByVal intIndex As Integer, ByVal strName As String, ByVal strValue As String)
+    Public Sub SetItemInArrayListWithSeparator(ByVal aArrayList As ArrayList, ByVal intIndex As Integer, ByVal strName As String, ByVal strValue As String)
         Dim strFile As String = Split(CStr(aArrayList(intIndex)), strTab).Last
         Dim strFileName As String = jnGetLastWordInStringDelimitedByCharacter(strFile, {"\"c, "/"c})
         aArrayList(intIndex) = Tuple.Create(intIndex, strFile.Substring(0, strFile.Length - strFileName.Length) & strName,
@@ -305,7 +305,7 @@ Module jnMonitorCommon
     End Sub
 
     'Shows when the grid was checked and how many of its rows fit the pattern
-    Public Sub SetDecirsionNotification(ByVal oPanel As Control, ByVal oDeltaLabel As Control, ByVal oGrid As DataGridView, ByVal strPattern As String, ByVal oColumn As DataGridViewColumn, ByVal oLastCheckLabel As Control, ByVal oCountLabel As Control, ByVal strPrefix As String, ByVal oToolTip As ToolTip)
+    Public Sub SetDecisionNotification(ByVal oPanel As Control, ByVal oDeltaLabel As Control, ByVal oGrid As DataGridView, ByVal strPattern As String, ByVal oColumn As DataGridViewColumn, ByVal oLastCheckLabel As Control, ByVal oCountLabel As Control, ByVal strPrefix As String, ByVal oToolTip As ToolTip)
         oPanel.SuspendLayout()
         Dim intTries As Integer = oGrid.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) FixNull(c.Value) Like "*" & strPattern))
         oLastCheckLabel.Text = Now.ToString("yyyy-MM-dd HH:mm:ss")
