@@ -127,7 +127,7 @@ Partial Public Class frmMonitor
         ' DoEvents in the load loop can fire this handler again mid-load. A re-entrant call only
         ' records a pending viewer load and returns.
         If _bGridLoadBusy Then
-            _iPendingTabLoad = iReportRunnerTab.Viewer.GetHashCode
+            _iPendingTabLoad = iReportRunnerTab.Viewer
             Exit Sub
         End If
 

@@ -18,16 +18,16 @@ Partial Public Class frmMonitor
             ' The fallback path under "jn" is used as is, whether or not the file exists there.
             strViewerAppName = jnAddTrailingSlashToDirectoryIfDoesntExist(jnAddTrailingSlashToDirectoryIfDoesntExist(jnAddTrailingSlashToDirectoryIfDoesntExist(ProgramFilesx86()) & "jn") & ReportRunnerMonitorSubDirAlt) & SCHEDULER_VIEWER_APP_NAME
         End If
-        SetToolStripText(CType(Me.ToolStripStatusLabelJobsMonitored, ToolStripStatusLabel), strViewerAppName)
+        SetToolStripText(Me.ToolStripStatusLabelJobsMonitored, strViewerAppName)
         Dim strJobName As String = JOB_RUNNER_IDENTIFIER & strViewerAppName
         strBatchLogFileDirectory = JOB_RUNNER_DEFAULT_LOG_FILE_LOCATION & "\" & Mid(strViewerAppName, Len(jnAddTrailingSlashToDirectoryIfDoesntExist(ProgramFilesx86())) + 1)
         strViewerLogFileDirectory = JOB_RUNNER_DEFAULT_LOG_FILE_LOCATION & "\" & SCHEDULER_VIEWER_APP_NAME
 
-        SetToolStripText(CType(Me.ToolStripStatusLabelMonitorStatus, ToolStripStatusLabel), "Connecting to Performance Counters ... Please wait")
+        SetToolStripText(Me.ToolStripStatusLabelMonitorStatus, "Connecting to Performance Counters ... Please wait")
         ' Lets the status text paint before the counters are created in the loop below.
         Application.DoEvents()
 
-        SetToolStripText(CType(Me.ToolStripStatusLabelLastContact2, ToolStripStatusLabel), String.Empty)
+        SetToolStripText(Me.ToolStripStatusLabelLastContact2, String.Empty)
 
         Me.LabelBatchLogFileDirectory.Text = strBatchLogFileDirectory
         Me.LabelViewerLogFileDirectory.Text = strViewerLogFileDirectory
@@ -36,8 +36,8 @@ Partial Public Class frmMonitor
         Me.LabelBatchLocation.Text = CStr(Me.JnButtonOpenBatchBackups.Tag)
         Me.LabelViewerLocation.Text = CStr(Me.JnButtonOpenViewerBackups.Tag)
 
-        SetToolStripText(CType(Me.lnkBatchLogFileFolder, ToolStripStatusLabel), strBatchLogFileDirectory)
-        SetToolStripText(CType(Me.lnkViewerLogFileFolder, ToolStripStatusLabel), strViewerLogFileDirectory)
+        SetToolStripText(Me.lnkBatchLogFileFolder, strBatchLogFileDirectory)
+        SetToolStripText(Me.lnkViewerLogFileFolder, strViewerLogFileDirectory)
 
         Me.lnkScheduledTaskReport.Text = GetReportingTask(strJobName)
 

@@ -87,9 +87,9 @@ Partial Public Class frmMonitor
 
                                 ' Run Tasks Only
                                 Try
-                                    ' Both sides are lowercased, so the dtexec match on the first
-                                    ' action's text ignores case.
-                                    If tsk.Definition.Actions.Item(0).ToString.ToLower.Contains("dtexec".ToLower) Then
+                                    ' The first action's text is lowercased, so the dtexec match
+                                    ' ignores case.
+                                    If tsk.Definition.Actions.Item(0).ToString.ToLower.Contains("dtexec") Then
                                         countTasks_Running += 1
                                         summary_running.Append(vbTab & vbTab & "Name: " & FixNull(tsk.Path) & vbCrLf)
 
@@ -119,7 +119,7 @@ Partial Public Class frmMonitor
                                     ' runs are read for every task. A read error therefore adds an
                                     ' error block here even for tasks that are not dtexec runs. A
                                     ' nonzero last result or any missed run qualifies.
-                                    If tsk.Definition.Actions.Item(0).ToString.ToLower.Contains("dtexec".ToLower) And (tsk.LastTaskResult <> 0 Or tsk.NumberOfMissedRuns > 0) Then
+                                    If tsk.Definition.Actions.Item(0).ToString.ToLower.Contains("dtexec") And (tsk.LastTaskResult <> 0 Or tsk.NumberOfMissedRuns > 0) Then
                                         countTasks_Enabled += 1
                                         summary_enabled.Append(vbTab & vbTab & "Name: " & FixNull(tsk.Path) & vbCrLf)
 

@@ -16,7 +16,7 @@ Partial Public Class frmMonitor
         Else
             Call LoadTabProcessesOnGo()
             CheckBox15ProcessesRefresh.Visible = True
-            GroupBoxProcessRecycleManagement.Visible = CBool(1)
+            GroupBoxProcessRecycleManagement.Visible = True
         End If
     End Sub
 
@@ -105,12 +105,12 @@ Partial Public Class frmMonitor
             bArrayListGoodBadBatchLoaded = False
             Dim strStartDateTime = ""
             Dim strEndDateTime As String = ""
-            If LateCheckBoxBatchSearchDates.Checked = CBool(1) Then
+            If LateCheckBoxBatchSearchDates.Checked = True Then
                 strStartDateTime = CStr(MonthCalendarBatchSearchStartDate.SelectedDate)
                 strEndDateTime = CStr(MonthCalendarBatchSearchEndDate.SelectedDate)
             Else
-                strStartDateTime = CStr(Today & " " & "00:00")
-                strEndDateTime = CStr(Today & " " & "23:59")
+                strStartDateTime = Today & " " & "00:00"
+                strEndDateTime = Today & " " & "23:59"
             End If
 
             ' The flag is cleared just above, so this block runs on every click and reloads from
@@ -159,7 +159,7 @@ Partial Public Class frmMonitor
                     ' with fewer than four fields throws here.
                     strBackupFilePath = FixPath(strBatchLogFileDirectory & GetLastFromStringCSV(Split(aArrayListGoodBadBatch(iBatchInt), jnBatchMonitorStringSplitter)(3)))
                     If jnFileNameExists(strBackupFilePath) Then
-                        Dim bChangesMade = CBool(0)
+                        Dim bChangesMade = False
                         Dim strBatchResultBackupReadLine = ReplaceInString(ReadLine(strBackupFilePath, 1, bChangesMade), strCRLF2c, strCRt & strCRLF, 0, -1, CompareMethod.Text)
                         ' When ReadLine reports changes, commas are quoted and each strCR & strLF
                         ' pair becomes a literal <crlf>. This keeps the appended field on one

@@ -26,7 +26,7 @@ Partial Public Class frmMonitor
             Dim strRunEndDate As String = ""
             Dim strRunBatchType As String = ""
 
-            Dim bLoadItem As Boolean = CBool(True)
+            Dim bLoadItem As Boolean = True
             ' The checkbox is read once, so every row in this pass uses the same filter even if it
             ' changes during DoEvents.
             Dim bPreviousOfOne As Boolean = Me.CheckBoxPreviousMonth.Checked
@@ -64,12 +64,12 @@ Partial Public Class frmMonitor
                         ' In previous-month mode only these two exact, case-sensitive type values
                         ' are kept. Everything else is skipped.
                         If ((strRunBatchType = "Previous-Of-One") Or (strRunBatchType = "Previous-Of-One-NExt")) Then
-                            bLoadItem = CBool(True)
+                            bLoadItem = True
                         Else
-                            bLoadItem = CBool(False)
+                            bLoadItem = False
                         End If
                     Else
-                        bLoadItem = CBool(True)
+                        bLoadItem = True
                     End If
 
                     Dim drArr() As String = New String(3) {}
@@ -177,13 +177,13 @@ Partial Public Class frmMonitor
     Private Sub JnButtonRefreshBatch_Click(sender As Object, e As EventArgs) Handles JnButtonRefreshBatch.Click
 
         ' Clearing the flag marks the cached list as stale before the load runs again.
-        Me.bArrayListGoodBadBatchLoaded = CBool(False)
+        Me.bArrayListGoodBadBatchLoaded = False
         Call frmMonitor_Load(Me, Nothing)
 
     End Sub
 
     Private Sub CheckBoxPreviousMonth_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxPreviousMonth.CheckedChanged
-        Me.bArrayListGoodBadBatchLoaded = CBool(False)
+        Me.bArrayListGoodBadBatchLoaded = False
         Call frmMonitor_Load(Me, Nothing)
     End Sub
 
