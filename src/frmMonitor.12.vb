@@ -83,7 +83,7 @@ Partial Public Class frmMonitor
                 aRow = {strMostRecentFileDate, strMostRecentFileInfoString, strOldestOfARun, strNewestOfARun}
 
                 If bAddTheLine Then
-                    Dim index As Integer = DataGridViewX3Viewer.Rows.Add(aRow)
+                    DataGridViewX3Viewer.Rows.Add(aRow)
                 End If
 
                 aRow = Nothing
@@ -167,7 +167,7 @@ Partial Public Class frmMonitor
 
     Private Sub JnButtonControlUpdateTasks_Click(sender As System.Object, e As System.EventArgs) Handles JnButtonControlUpdateTasks.Click
 
-        Dim dlgResult As DialogResult = frmResaveCredentials.ShowDialog(Me)
+        frmResaveCredentials.ShowDialog(Me)
         frmResaveCredentials = Nothing
 
     End Sub

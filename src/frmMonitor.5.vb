@@ -45,7 +45,7 @@ Partial Public Class frmMonitor
         ' continues.
         If Not IsProtectedModeActivated() Then
             Me.chkBoxDebugMode.Checked = False
-            Dim response As DialogResult = MessageBox.Show("Protected mode has not been activated." + ControlChars.NewLine + "Users will be able to change behavior of scheduled tasks toO/S builtin user account !" + ControlChars.NewLine + ControlChars.NewLine + "To activate protected mode - include following entry in your application's config file:" + ControlChars.NewLine + ControlChars.NewLine + "   <appSettings>  " + ControlChars.NewLine + "       <add key=""ph88888"" value=*  /> " + ControlChars.NewLine + "   </appSettings>" + ControlChars.NewLine + ControlChars.NewLine + _
+            MessageBox.Show("Protected mode has not been activated." + ControlChars.NewLine + "Users will be able to change behavior of scheduled tasks toO/S builtin user account !" + ControlChars.NewLine + ControlChars.NewLine + "To activate protected mode - include following entry in your application's config file:" + ControlChars.NewLine + ControlChars.NewLine + "   <appSettings>  " + ControlChars.NewLine + "       <add key=""ph88888"" value=*  /> " + ControlChars.NewLine + "   </appSettings>" + ControlChars.NewLine + ControlChars.NewLine + _
             "E.g. Specific users will be admitted to administration screens only.", "Protected Mode not activated", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
 

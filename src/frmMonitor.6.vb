@@ -72,11 +72,6 @@ Partial Public Class frmMonitor
     ''' Contains is case-sensitive here, and Option Compare Text does not change that.
     ''' </summary>
     Private Function jnProtectCommandLine(strCommandLine As String) As String
-        If strCommandLine.Contains("") Then
-            ' do nothing
-            strCommandLine = strCommandLine
-        End If
-
         ' The first matching token wins and the whole command line is replaced, not just the
         ' token. Longer tokens must stay above the shorter ones they contain, for example /DEVELPC
         ' before /DEV, /BADAGENTDB before /AGENTDB, and QCLSQLESFSS2014 before QCLSQLESFSS.

@@ -28,8 +28,7 @@ Partial Public Class frmMonitor
             Clipboard.SetText(TextBoxReportRunnerInfo.Text)
 
         Catch ex As Exception
-            Dim MsgBoxResult As MsgBoxResult
-            MsgBoxResult = MsgBox("An error occurred while copying the text." & vbCr & ex.ToString, MsgBoxStyle.Critical)
+            MsgBox("An error occurred while copying the text." & vbCr & ex.ToString, MsgBoxStyle.Critical)
             Exit Sub
         End Try
     End Sub
@@ -40,8 +39,7 @@ Partial Public Class frmMonitor
             Clipboard.SetText(TextBoxSchedulerAll.Text)
 
         Catch ex As Exception
-            Dim MsgBoxResult As MsgBoxResult
-            MsgBoxResult = MsgBox("An error occurred while copying the text." & vbCr & ex.ToString, MsgBoxStyle.Critical)
+            MsgBox("An error occurred while copying the text." & vbCr & ex.ToString, MsgBoxStyle.Critical)
             Exit Sub
         End Try
     End Sub
@@ -52,8 +50,7 @@ Partial Public Class frmMonitor
             Clipboard.SetText(TextBoxUpcomingRuns.Text)
 
         Catch ex As Exception
-            Dim MsgBoxResult As MsgBoxResult
-            MsgBoxResult = MsgBox("An error occurred while copying the text." & vbCr & ex.ToString, MsgBoxStyle.Critical)
+            MsgBox("An error occurred while copying the text." & vbCr & ex.ToString, MsgBoxStyle.Critical)
             Exit Sub
         End Try
     End Sub
@@ -64,8 +61,7 @@ Partial Public Class frmMonitor
             Clipboard.SetText(TextBoxMissedRunsAndFailures.Text)
 
         Catch ex As Exception
-            Dim MsgBoxResult As MsgBoxResult
-            MsgBoxResult = MsgBox("An error occurred while copying the text." & vbCr & ex.ToString, MsgBoxStyle.Critical)
+            MsgBox("An error occurred while copying the text." & vbCr & ex.ToString, MsgBoxStyle.Critical)
             Exit Sub
         End Try
     End Sub
@@ -119,13 +115,12 @@ Partial Public Class frmMonitor
                 aArrayListGoodBadBatch.Clear()
                 strBatchLoadError = ""
                 ' The end date names the log subfolder, as yyyy-MM-dd: no time, no culture's separators.
-                Dim strLoadBatch1 = LoadGoodBadBatch(strBatchLogFileDirectory & "\" & Format(CDate(strEndDateTime), "yyyy-MM-dd") & "\", strStartDateTime, strEndDateTime)
-                Dim strLoadBatch = strLoadBatch1
+                Dim strLoadBatch = LoadGoodBadBatch(strBatchLogFileDirectory & "\" & Format(CDate(strEndDateTime), "yyyy-MM-dd") & "\", strStartDateTime, strEndDateTime)
 
                 ' The string from the first call is used only as error detail when this call
                 ' returns False. If that string is empty, the generic message is used instead.
                 If Not LoadGoodBadBatch(strBatchLogFileDirectory & "\" & Format(CDate(strEndDateTime), "yyyy-MM-dd") & "\", strStartDateTime, strEndDateTime, aArrayListGoodBadBatch) Then
-                    If Not strLoadBatch1 = "" Then
+                    If Not strLoadBatch = "" Then
                         strBatchLoadError = "An error occurred while loading the good / bad batch data." & vbCr & strLoadBatch
                         If Not strLastLoadErrorMessage = "" Then
                             strBatchLoadError = strBatchLoadError & vbCr & strCRLF & strLastLoadErrorMessage & vbCr

@@ -82,13 +82,9 @@ Partial Public Class frmMonitor
 
                     drArr(3) = strRunBatchType
 
-                    Dim drow As String() = drArr
-
                     If (bLoadItem = True) Then
-                        Dim iAddValue As Integer = Me.DataGridViewX1.Rows.Add(drow)
+                        Me.DataGridViewX1.Rows.Add(drArr)
                     End If
-
-                    drow = Nothing
 
                 End If
             Next
@@ -208,7 +204,7 @@ Partial Public Class frmMonitor
 
         Else
 
-            Dim oResult As MsgBoxResult = MsgBox("This Row is not a Batch Log row. The first column is used to store hidden view log information", MsgBoxStyle.OkOnly)
+            MsgBox("This Row is not a Batch Log row. The first column is used to store hidden view log information", MsgBoxStyle.OkOnly)
 
         End If
 

@@ -17,13 +17,13 @@ Public Class frmResaveCredentials
 
     Private Sub JnButtonUpdate_Click(sender As Object, e As EventArgs) Handles JnButtonUpdate.Click
         If Trim(Me.TextBoxStartsWith.Text) = "" Then
-            Dim resp As MsgBoxResult = MsgBox("The start-of-string value cannot be blank. This should be at least the first few letters of the scheduled task name to match e.g. 'ClaimPat'")
+            MsgBox("The start-of-string value cannot be blank. This should be at least the first few letters of the scheduled task name to match e.g. 'ClaimPat'")
             Exit Sub
         End If
         ' LabelCount is only filled after the cached list has been filtered, so empty means the
         ' prefix is blank, the list is still loading, or the load failed.
         If Me.LabelCount.Text = "" Then
-            Dim resp As MsgBoxResult = MsgBox("No scheduled tasks match the start-of-string value.")
+            MsgBox("No scheduled tasks match the start-of-string value.")
             Exit Sub
         End If
         ' Kept in step with the "$" rule in kkUpdateScheduledTaskCredentials, which drops the
@@ -33,7 +33,7 @@ Public Class frmResaveCredentials
             kkUpdateScheduledTaskCredentials(Trim(Me.TextBoxID.Text), Trim(Me.TextBoxPassword.Text), Trim(Me.TextBoxStartsWith.Text))
             Exit Sub
         End If
-        Dim respMissing As MsgBoxResult = MsgBox("Windows user ID and password cannot be blank.")
+        MsgBox("Windows user ID and password cannot be blank.")
     End Sub
 
     Private Sub frmResaveCredentials_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -232,11 +232,11 @@ Public Class frmResaveCredentials
             If iFailed > 0 Then
                 Me.LabelStatus.Text = "Status: " & iUpdated.ToString() & " scheduled tasks updated. " & iFailed.ToString() & " scheduled tasks failed."
                 Me.strSessionLog = strSessionLog & vbCrLf & Now.ToString("yyyy-MM-dd HH:mm:ss") & vbTab & iUpdated.ToString() & " scheduled tasks updated. " & iFailed.ToString() & " scheduled tasks failed."
-                Dim resp As MsgBoxResult = MsgBox(iUpdated.ToString() & " scheduled tasks updated - " & iFailed.ToString() & " scheduled tasks failed. There might be a host file or firewall issue.")
+                MsgBox(iUpdated.ToString() & " scheduled tasks updated - " & iFailed.ToString() & " scheduled tasks failed. There might be a host file or firewall issue.")
             Else
                 Me.LabelStatus.Text = "All done."
                 Me.strSessionLog = strSessionLog & vbCrLf & Now.ToString("yyyy-MM-dd HH:mm:ss") & " - " & iUpdated.ToString() & " scheduled tasks updated."
-                Dim resp As MsgBoxResult = MsgBox("All done - " & iUpdated.ToString() & " scheduled tasks updated.")
+                MsgBox("All done - " & iUpdated.ToString() & " scheduled tasks updated.")
             End If
         End If
         Me.UseWaitCursor = False

@@ -239,7 +239,7 @@ Bailout:
                         ' Lines are added to whatever the list already holds and are never
                         ' cleared. Blank lines are skipped. Lines added before a failure stay in
                         ' the list.
-                        Dim intIndex As Integer = aArrayList.Add(strFile)
+                        aArrayList.Add(strFile)
                     End If
                     strFile = Input.ReadLine()
                 End While
@@ -276,10 +276,10 @@ Bailout:
                     If jnUS_DateFormat_FromDate(pFileSystemInfo.LastWriteTime) = jnUS_DateFormat_FromDate(Date.Now) Then
                         ' Each entry is LastWriteTime, tab, strFileMailOrSQL, tab, full path.
                         ' Entries are appended to the existing list.
-                        Dim i200OK As Integer = aArrayList.Add(pFileSystemInfo.LastWriteTime.ToString & strTab & strFileMailOrSQL & strTab & pFileSystemInfo.FullName)
+                        aArrayList.Add(pFileSystemInfo.LastWriteTime.ToString & strTab & strFileMailOrSQL & strTab & pFileSystemInfo.FullName)
                     End If
                 Else
-                    Dim i200OK As Integer = aArrayList.Add(pFileSystemInfo.LastWriteTime.ToString & strTab & strFileMailOrSQL & strTab & pFileSystemInfo.FullName)
+                    aArrayList.Add(pFileSystemInfo.LastWriteTime.ToString & strTab & strFileMailOrSQL & strTab & pFileSystemInfo.FullName)
                 End If
             Next
             jnLoadArrayWithEventServerFileListInfoFromDirectoryPassed = True
@@ -313,10 +313,10 @@ Bailout:
                     If jnUS_DateFormat_FromDate(pFileSystemInfo.LastWriteTime) = jnUS_DateFormat_FromDate(Date.Now) Then
                         ' Each entry is LastWriteTime, tab, full path. Entries are appended to the
                         ' existing list.
-                        Dim intAdd As Integer = aArrayList.Add(pFileSystemInfo.LastWriteTime.ToString & strTab & pFileSystemInfo.FullName)
+                        aArrayList.Add(pFileSystemInfo.LastWriteTime.ToString & strTab & pFileSystemInfo.FullName)
                     End If
                 Else
-                    Dim intAdd As Integer = aArrayList.Add(pFileSystemInfo.LastWriteTime.ToString & strTab & pFileSystemInfo.FullName)
+                    aArrayList.Add(pFileSystemInfo.LastWriteTime.ToString & strTab & pFileSystemInfo.FullName)
                 End If
             Next
             jnLoadArrayWithViewerFileListInfoFromDirectoryPassed = True
