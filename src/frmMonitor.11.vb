@@ -25,7 +25,7 @@ Partial Public Class frmMonitor
 
     Private Sub CheckBoxEventServerNonZeroOnly_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxEventServerNonZeroOnly.CheckedChanged
         If _bGridLoadBusy Then
-            _iPendingTabLoad = 1
+            _iPendingTabLoad = mintJNGridEventServer
             Return
         End If
         _bGridLoadBusy = True
@@ -167,7 +167,7 @@ Partial Public Class frmMonitor
                         BeginInvoke(New CompletionCallback(AddressOf RaiseSelectedTabRefresh))
                     Case 2
                         BeginInvoke(New CompletionCallback(AddressOf RaiseViewerSwitch))
-                    Case 3
+                    Case iReportRunnerTab.Viewer
                         BeginInvoke(New CompletionCallback(AddressOf RaiseViewerReload))
                 End Select
             Catch ex As Exception

@@ -85,7 +85,7 @@ Partial Public Class frmMonitor
     ''' </summary>
     Private Sub SuperTabItem3Batch_Click(sender As Object, e As EventArgs) Handles SuperTabItem3Batch.Click
         If _bGridLoadBusy Then
-            _iPendingTabLoad = 1
+            _iPendingTabLoad = MONITOR_BatchLog
             Return
         End If
         _bGridLoadBusy = True
