@@ -23,7 +23,7 @@ Partial Public Class frmMonitor
 
                 Dim lExecutingPids As New HashSet(Of String)
                 For Each oPidDetail As Tuple(Of Integer, String, String) In ProcessInfos
-                    Dim sParentPid As Integer = oPidDetail.Item1
+                    Dim iPid As Integer = oPidDetail.Item1
                     Dim sPid As String = oPidDetail.Item2
                     lExecutingPids.Add(sPid)
 
@@ -35,7 +35,7 @@ Partial Public Class frmMonitor
                     Else
                         Try
                             ' Build the query using the captured variables
-                            Dim strQuery As String = String.Format(Messages.pesString(20071), sParentPid)
+                            Dim strQuery As String = String.Format(Messages.pesString(20071), iPid)
 
                             Using searcher As New ManagementObjectSearcher(strQuery)
                                 Using procList As ManagementObjectCollection = searcher.Get
